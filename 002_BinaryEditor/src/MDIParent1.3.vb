@@ -94,7 +94,7 @@ Partial Public Class MDIParent1
     End Sub
 
     Private Sub HexCalculatorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HexCalculatorToolStripMenuItem.Click
-        Dim calc As New HexCalc
+        Dim calc As New diaBinaryCalc
         calc.MdiParent = Me
         calc.Show()
     End Sub

@@ -1051,4 +1051,7 @@ ImportingDone:
 
     End Sub
 
+    'PLACEHOLDER (issue 6)
+    Public Sub FixCategoryError()
+    End Sub
 End Module
