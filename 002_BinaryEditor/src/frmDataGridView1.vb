@@ -44,6 +44,22 @@ Public Class frmDataGridView1
         End If
     End Sub
 
+    Private Sub LoadDatasetForGrid()
+        'fills the dataset with the records of the SQL statement and shows them in the grid
+        Dim conn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & mDatabase.DatabaseLocation)
+        Dim da As New OleDbDataAdapter(SQLStatement, conn)
+        dsEditDataset = New DataSet
+        Try
+            conn.Open()
+            da.Fill(dsEditDataset)
+            DataGridView1.DataSource = dsEditDataset.Tables(0)
+        Catch ex As Exception
+            MsgBox("Error loading the data..." & vbNewLine & ex.Message)
+        Finally
+            conn.Close()
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Writes the changed rows to OSIDData and returns True when an error occurred. It returns
     ''' False when there was nothing to save.

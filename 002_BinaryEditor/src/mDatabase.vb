@@ -307,6 +307,51 @@ Module mDatabase
         End If
     End Sub
 
+    Function FillDataset(ByVal MapNumber As String, ByVal ClearDataset As Boolean) As Boolean
+        'fills the dsTableData dataset with the tables for the passed MAP number from the database
+        '"ALL" loads the tables of every MAP number, "Empty" loads only the field structure (no tables)
+        'returns True if the dataset was filled
+        Dim Result As Boolean = False
+
+        DataSetLoaded = False
+        If DatabaseLocation = "" Then Return False
+
+        'the Index goes first then the same field order used when saving the dataset (see UpdateDataset)
+        Dim FieldList As String
+        FieldList = "Index, MapNumber, TableName, StartPosition, ElementSize, Factor, Units, DisplayWholeNumbers, AllowNegative, ColumnCount, ColumnHeaders, RowCount, RowHeaders, TableDescription, MainCategory, SubCategory, OKtoExport, DateAdded, LastModified"
+
+        Dim cn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DatabaseLocation)
+        Dim sSQL As String = "select " & FieldList & " from TableData"
+        Dim da As New OleDb.OleDbDataAdapter(sSQL, cn)
+
+        Select Case MapNumber
+            Case "ALL"
+            Case "Empty"
+                sSQL = sSQL & " where Index is Null" 'Index is never empty so no records are returned
+            Case Else
+                sSQL = sSQL & " where MapNumber=?"
+                da.SelectCommand.Parameters.AddWithValue("@MapNumber", Val(MapNumber))
+        End Select
+        If SortTablesBy <> "" Then sSQL = sSQL & " order by " & SortTablesBy
+        da.SelectCommand.CommandText = sSQL
+
+        Try
+            cn.Open()
+            'start over unless the tables are being added to the ones already loaded
+            If ClearDataset Then dsTableData = New DataSet
+            da.Fill(dsTableData)
+
+            Result = True
+        Catch ex As Exception
+            MsgBox("Error loading the tables from the database..." & vbNewLine & vbNewLine & ex.Message)
+        Finally
+            cn.Close()
+        End Try
+
+        DataSetLoaded = Result
+        Return Result
+    End Function
+
     Function UpdateDataset(ByVal DatasetToUpdate As DataSet, ByVal DatabaseToUpdate As String) As Boolean
         'this routine works differently than the routine that updates the Location Database.
         'This sub composites a string and builds multiple SQLqueries. Each line in the query just sets a value for one field as opposed
@@ -936,6 +981,77 @@ ImportingDone:
         End With
     End Sub
 
+    Sub CopyToDatabase_DataTables(ByVal SourceDB As String, ByVal DestDB As String, ByVal MapNumber As Short, ByVal ShowProgress As Boolean)
+        'copies the tables of a MAP number from the source database into the destination database (Merge Tables)
+        'a table that is already in the destination (same MAP number and name) is updated, the others are added
+        'MapNumber 9999 copies the tables of all of the MAP numbers - they are all added, without checking for duplicates
+        If Not VerifyFields_TableData(SourceDB) Or Not VerifyFields_TableData(DestDB) Then
+            MessageBox.Show("Can not continue - missing fields in table")
+            Exit Sub
+        End If
+
+        Dim dsSource As New DataSet 'tables to be copied
+        Dim dsDest As New DataSet   'tables already in the destination database
+        Dim FieldList As String
+        FieldList = "Index, MapNumber, TableName, StartPosition, ElementSize, Factor, Units, DisplayWholeNumbers, AllowNegative, ColumnCount, ColumnHeaders, RowCount, RowHeaders, TableDescription, MainCategory, SubCategory, OKtoExport, DateAdded, LastModified"
+        Dim sSQL As String = "select " & FieldList & " from TableData"
+        If MapNumber <> 9999 Then sSQL = sSQL & " where MapNumber=?"
+
+        Dim cn As OleDb.OleDbConnection
+        Dim da As OleDb.OleDbDataAdapter
+        Dim DBs() As String = {SourceDB, DestDB}
+        Dim DSs() As DataSet = {dsSource, dsDest}
+        Dim I As Integer
+        For I = 0 To 1
+            cn = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DBs(I))
+            Try
+                cn.Open()
+                da = New OleDb.OleDbDataAdapter(sSQL, cn)
+                If MapNumber <> 9999 Then da.SelectCommand.Parameters.AddWithValue("@MapNumber", MapNumber)
+                da.Fill(DSs(I))
+            Catch ex As Exception
+                MessageBox.Show("Error reading the tables from " & DBs(I) & vbNewLine & vbNewLine & ex.Message)
+                Exit Sub
+            Finally
+                cn.Close()
+            End Try
+        Next
+
+        If dsSource.Tables(0).Rows.Count = 0 Then
+            MessageBox.Show("There are no tables to copy from the source database.")
+            Exit Sub
+        End If
+
+        Dim dlgProgress As ProgressDialog = Nothing
+        If ShowProgress Then
+            dlgProgress = New ProgressDialog
+            dlgProgress.ProgressBar1.Maximum = dsSource.Tables(0).Rows.Count
+            dlgProgress.StartPosition = FormStartPosition.CenterScreen
+            dlgProgress.Show()
+        End If
+
+        Dim DestRows() As DataRow
+        For I = 0 To dsSource.Tables(0).Rows.Count - 1
+            If ShowProgress Then
+                dlgProgress.ProgressBar1.Value = I
+                dlgProgress.Label1.Text = "Copying " & dsSource.Tables(0).Rows(I)("TableName").ToString
+                Application.DoEvents()
+            End If
+
+            DestRows = New DataRow() {}
+            If MapNumber <> 9999 Then DestRows = dsDest.Tables(0).Select("TableName = '" & dsSource.Tables(0).Rows(I)("TableName").ToString.Replace("'", "''") & "'")
+            If DestRows.Length > 0 Then
+                EditRowInDS(dsDest, DestRows(0)("Index"), dsSource, I) 'table exists - update it
+            Else
+                AddRowToDS(dsDest, dsSource, I) 'new table - add it
+            End If
+        Next
+        If ShowProgress Then dlgProgress.Close()
+
+        'save the merged tables to the destination database
+        UpdateDataset(dsDest, DestDB)
+    End Sub
+
     Sub ExportTableToCSV(ByVal sFilePath As String, ByVal sDatabasePath As String)
         'this function exports the Tables database to a csv file. Useful when a user wants to perform Excel manipulation, etc. 
 
@@ -1051,7 +1167,25 @@ ImportingDone:
 
     End Sub
 
-    'PLACEHOLDER (issue 6)
     Public Sub FixCategoryError()
+        'repairs the misspelled 'Torque Managment' main category in all of the records in the database
+        Dim RecordCount As Integer = 0
+
+        Dim cn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DatabaseLocation)
+        cn.Open()
+
+        Dim cmd As New OleDb.OleDbCommand("UPDATE TableData SET MainCategory=? where MainCategory=?", cn)
+        cmd.Parameters.AddWithValue("@NewCategory", "Torque Management")
+        cmd.Parameters.AddWithValue("@OldCategory", "Torque Managment")
+
+        Try
+            RecordCount = cmd.ExecuteNonQuery()
+            If RecordCount > 0 Then DatabaseHasChanged = True
+            MessageBox.Show("Finished repairing " & RecordCount.ToString & " record(s).", "Repair Spelling", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            MessageBox.Show("Error repairing the category spelling" & vbNewLine & vbNewLine & ex.Message)
+        Finally
+            cn.Close()
+        End Try
     End Sub
 End Module
