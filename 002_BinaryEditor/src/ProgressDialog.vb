@@ -1,8 +1,7 @@
-'PLACEHOLDER (issue 7): replaced by the real form
+''' <summary>
+''' Small modeless window shown during long saves, imports, exports and compares. The callers
+''' create it, show it and set ProgressBar1, Label1, Skipping and Counter themselves.
+''' </summary>
 Public Class ProgressDialog
-    Inherits System.Windows.Forms.Form
-    Friend ProgressBar1 As New ProgressBar
-    Friend Label1 As New Label
-    Friend Skipping As New Label
-    Friend Counter As New Label
+
 End Class
