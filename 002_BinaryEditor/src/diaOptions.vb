@@ -21,10 +21,10 @@ Public Class diaOptions
             If IO.File.Exists(Application.StartupPath & "\options.ini") Then
                 IO.File.Delete(Application.StartupPath & "\options.ini")
                 ResetINI = False
-                ' With this flag set, the next Load reads the database keys from the DataBase
-                ' section and no longer from Paths.
-                readINI.ReadINI.writeINI(Application.StartupPath & "\options.ini", "Flags", "INIStructureUpdated", True)
             End If
+            ' With this flag set, the next Load reads the database keys from the DataBase
+            ' section and no longer from Paths. A new file needs it too.
+            readINI.ReadINI.writeINI(Application.StartupPath & "\options.ini", "Flags", "INIStructureUpdated", True)
         End If
 
 
