@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class frmBinaryViewer
     Inherits System.Windows.Forms.Form
 
-    Private TextBoxLocations() As System.Drawing.Point
+    Private TextBoxLocations(3) As System.Drawing.Point
     Private BIN_CRC As String
     Private CRC_Location As Long
     Private OSID_Location As Long

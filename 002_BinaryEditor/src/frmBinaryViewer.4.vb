@@ -305,7 +305,7 @@ Partial Public Class frmBinaryViewer
         End If
     End Sub
 
-    Private Sub frmBinaryViewer_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmBinaryViewer_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The first close request is cancelled and reissued through Close_Form with the flag set,
         ' so the second pass closes.
         If Form_Closing = False Then
@@ -318,11 +318,11 @@ Partial Public Class frmBinaryViewer
         Form_Closing = True
         Me.Close()
     End Sub
-    Private Sub frmBinaryViewer_HandleDestroyed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmBinaryViewer_HandleDestroyed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.HandleDestroyed
         ViewerOpen = False
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ViewerOpen = True
         ' Records where TextBox6 to TextBox9 start so they can be put back later.
         TextBoxLocations(0) = TextBox6.Location

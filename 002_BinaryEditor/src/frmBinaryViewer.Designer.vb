@@ -1049,9 +1049,4 @@ Partial Class frmBinaryViewer
     Friend WithEvents Button16 As System.Windows.Forms.Button
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
-    Function GetCalInfoIndex(ByVal name As String) As Integer
-        Return -1
-    End Function
-    Sub ReloadListBox()
-    End Sub
 End Class

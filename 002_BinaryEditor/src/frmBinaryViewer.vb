@@ -101,6 +101,27 @@ Partial Public Class frmBinaryViewer
         Add_New = False
     End Sub
 
+    ''' <summary>
+    ''' The dataset row of the named table, found in CalInfo as LoadListBox filled it; -1 when no
+    ''' loaded table has that name.
+    ''' </summary>
+    Function GetCalInfoIndex(ByVal name As String) As Integer
+        For i As Integer = 0 To CalInfo.GetUpperBound(0)
+            If CalInfo(i, 0) Is Nothing Then Exit For
+            If CalInfo(i, 0) = name Then Return i
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>
+    ''' Reads the tables of the current map again, in the order SortTablesBy now gives, and
+    ''' rebuilds the list and tree. Nothing happens before a binary is loaded.
+    ''' </summary>
+    Sub ReloadListBox()
+        If Not Binary_Loaded Then Exit Sub
+        If FillDataset(Current_MAP_Number, True) Then LoadListBox()
+    End Sub
+
     Private Sub UpdateRecentFiles(ByVal sFileName As String)
 
         Dim i As Integer
