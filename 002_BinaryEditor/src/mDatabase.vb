@@ -23,7 +23,7 @@ Module mDatabase
 
 
         Dim objJetEngine As Object  'object to run JET engine - uses late binding
-        objJetEngine = Activator.CreateInstance(Type.GetTypeFromProgID("JRO.JetEngine"))
+        objJetEngine = CreateObject("JRO.JetEngine")
         Dim args() As Object 'source and destination connection strings
         Try
             args = New Object() {ConString, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DatabaseLocation & ".tmp ;Jet OLEDB:Engine Type=5"}
@@ -32,7 +32,7 @@ Module mDatabase
             File.Delete(DatabaseLocation)
             File.Move((DatabaseLocation & ".tmp"), DatabaseLocation)
 
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(objJetEngine) 'get rid of the engine object since we're done
+            If System.Runtime.InteropServices.Marshal.IsComObject(objJetEngine) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objJetEngine) 'get rid of the engine object since we're done
             objJetEngine = Nothing 'delete the JetEngine
         Catch ex As Exception
             MsgBox("Error compacting database..." & vbNewLine & vbNewLine & ex.Message)

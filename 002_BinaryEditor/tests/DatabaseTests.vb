@@ -1,0 +1,66 @@
+' Database jobs of mDatabase on SQLite files made from the shipped schema (needs sqlite3 on PATH).
+<Collection("DatabaseLocation")>
+Public Class DatabaseTests
+
+    ''' <summary>A new database: the main schema (Schema/TTDB.sql) when asked, then the given SQL.</summary>
+    Private Shared Function NewDatabase(ByVal sql As String, Optional ByVal mainSchema As Boolean = True) As String
+        Dim Db As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".mdb")
+        Dim SqlFile As String = Db & ".sql"
+        File.WriteAllText(SqlFile, If(mainSchema, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../src/Schema/TTDB.sql")), "") & sql)
+        Diagnostics.Process.Start("sqlite3", Db & " "".read " & SqlFile & """").WaitForExit()
+        File.Delete(SqlFile)
+        BinaryEditor.mDatabase.DatabaseLocation = Db
+        Return Db
+    End Function
+
+    Private Shared Function Query(ByVal db As String, ByVal sql As String) As String
+        Dim p As Diagnostics.Process = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("sqlite3", db & " """ & sql & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim Result As String = p.StandardOutput.ReadToEnd.Trim
+        p.WaitForExit()
+        Return Result
+    End Function
+
+    <Fact>
+    Public Sub GetMapNumber_Database_GivesTheMapOfTheOSIDAndZeroWhenUnknown()
+        NewDatabase("INSERT INTO OSIDData (OSID, MapNumber) VALUES (12593358, 42);")
+        Assert.Equal(42S, BinaryEditor.mDatabase.GetMapNumber_Database(12593358))
+        Assert.Equal(0S, BinaryEditor.mDatabase.GetMapNumber_Database(99))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteTableFromDatabase_RemovesTheRowAndIsFalseWhenNoRowMatches()
+        Dim Db As String = NewDatabase("INSERT INTO TableData (MapNumber, TableName) VALUES (1, 'A'), (1, 'B');")
+        Assert.True(BinaryEditor.mDatabase.DeleteTableFromDatabase(1))
+        Assert.Equal("B", Query(Db, "select group_concat(TableName) from TableData"))
+        Assert.False(BinaryEditor.mDatabase.DeleteTableFromDatabase(1))
+    End Sub
+
+    <Fact>
+    Public Sub VerifyFields_TableData_AddsTheMissingDateFields()
+        Dim Db As String = NewDatabase("CREATE TABLE TableData ([Index] INTEGER PRIMARY KEY, MapNumber INTEGER, TableName TEXT);", False)
+        Assert.True(BinaryEditor.mDatabase.VerifyFields_TableData(Db))
+        Assert.Equal("Index,MapNumber,TableName,DateAdded,LastModified", Query(Db, "select group_concat(name) from pragma_table_info('TableData')"))
+        Assert.True(BinaryEditor.mDatabase.VerifyFields_TableData(Db))
+    End Sub
+
+    <Fact>
+    Public Sub ExportAFRSparkTables_PutsTheStartOfEachMapOnTheClipboard()
+        NewDatabase("INSERT INTO TableData (MapNumber, TableName, StartPosition) VALUES (7, 'AFR Spark Modifier', '1F2A0'), (3, 'AFR Spark Modifier', '0C400'), (3, 'Other', '1');")
+        Assert.True(BinaryEditor.mDatabase.ExportAFRSparkTables())
+        Assert.Equal("Dim StartPos as String" & vbNewLine & vbNewLine & "Select Case MapNumber" & vbNewLine & _
+                     "Case 3" & vbNewLine & "    StartPos = ""0C400""" & vbNewLine & vbNewLine & _
+                     "Case 7" & vbNewLine & "    StartPos = ""1F2A0""" & vbNewLine & vbNewLine & "End Select", Clipboard.GetText)
+    End Sub
+
+    <Fact>
+    Public Sub CompactDatabase_LeavesTheCompactedDatabaseInPlace()
+        Dim Db As String = NewDatabase("WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 2000) " & _
+                                       "INSERT INTO TableData (MapNumber, TableName) SELECT i, printf('%.200c', 'x') FROM n; DELETE FROM TableData WHERE MapNumber > 1;")
+        Dim Before As Long = New FileInfo(Db).Length
+        BinaryEditor.mDatabase.CompactDatabase()
+        Assert.True(New FileInfo(Db).Length < Before)
+        Assert.False(File.Exists(Db & ".tmp"))
+        Assert.Equal("1", Query(Db, "select count(*) from TableData"))
+    End Sub
+
+End Class
