@@ -225,6 +225,7 @@ Partial Public Class MDIParent1
     End Sub
     Private Sub MDIParent1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim boolDontCheckDatabase As Boolean = False
+        Static Exiting As Boolean ' Mono's Application.Exit raises this event again; only the first pass calls it
         CloseCount += 1
         ' The first close only deals with the TableData dataset. When there are no changes, the
         ' count is bumped to 2 so this same pass also runs the database check.
@@ -245,7 +246,7 @@ Partial Public Class MDIParent1
         ' is skipped and the application exits.
         If CloseCount = 2 AndAlso Not boolDontCheckDatabase Then CheckDatabase()
         If Not boolDontCheckDatabase Then
-            Application.Exit()
+            If Not Exiting Then Exiting = True : Application.Exit()
         Else
             e.Cancel = True
         End If
