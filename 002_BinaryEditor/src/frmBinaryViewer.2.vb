@@ -575,7 +575,7 @@ Partial Public Class frmBinaryViewer
                         DecimalData = (Convert.ToInt32(allTableData, 16) * CncTableFactor)
                     Else
                         If NegValueAllowed Then
-                            DecimalData = (Convert.ToInt32(allTableData, 16) - 65534) * CncTableFactor
+                            DecimalData = (Convert.ToInt32(allTableData, 16) - 65536) * CncTableFactor
                         Else
                             DecimalData = (Convert.ToInt32(allTableData, 16) * CncTableFactor)
                         End If

@@ -194,7 +194,7 @@ Partial Public Class frmBinaryViewer
                         tmpvalue = Convert.ToInt32(tmpstr, 16) * Factor
                     Else
                         If ValueTooBig Then
-                            tmpvalue = (Convert.ToInt32(tmpstr, 16) - 65534) * Factor
+                            tmpvalue = (Convert.ToInt32(tmpstr, 16) - 65536) * Factor
                         Else
                             tmpvalue = Convert.ToInt32(tmpstr, 16) * Factor
                         End If

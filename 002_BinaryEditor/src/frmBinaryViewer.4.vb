@@ -349,7 +349,7 @@ Partial Public Class frmBinaryViewer
         CurrentGridPosition = (e.RowIndex * 16) + e.ColumnIndex
     End Sub
 
-    Private Sub DataGridView1_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentDoubleClick
+    Private Sub DataGridView1_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         Dim Calindex As Integer
         Dim CalLoc As Integer
         Dim hexCalLoc As String
@@ -391,7 +391,7 @@ Partial Public Class frmBinaryViewer
             col = 0
             row = Convert.ToInt32(TextBox1.Text.Substring(0, 4), 16)
             col = Convert.ToInt32(TextBox1.Text.Substring(4, 1), 16)
-            Me.DataGridView1.Item(col, row).Selected = True
+            Me.DataGridView1.CurrentCell = Me.DataGridView1.Item(col, row)
             ' Past row 5, scroll so that four rows above the target stay visible.
             If row > 5 Then
                 Me.DataGridView1.FirstDisplayedScrollingRowIndex = row - 4
@@ -438,6 +438,8 @@ Partial Public Class frmBinaryViewer
         Checkbox_listindex = CheckedListBox1.FindString(TreeView1.SelectedNode.Text)
         CheckedListBox1.SelectedIndex = Checkbox_listindex
         Calindex = GetCalInfoIndex(TreeView1.SelectedNode.Text)
+        ' A category node names no table.
+        If Calindex < 0 Then Exit Sub
         Listbox_Index_Changed(Calindex)
         Convert_Data(Calindex)
         GoToToolStripMenuItem.Enabled = True
@@ -481,7 +483,7 @@ Partial Public Class frmBinaryViewer
                 MapDecimal = LocalDecimal - Convert.ToInt32(Location.Substring(Location.Length - 1, 1), 16)
                 colindex = LocalDecimal - MapDecimal
                 RowIndex = (LocalDecimal - colindex) / 16
-                Me.DataGridView1.Item(colindex, RowIndex).Selected = True
+                Me.DataGridView1.CurrentCell = Me.DataGridView1.Item(colindex, RowIndex)
                 If RowIndex > 5 Then
                     Me.DataGridView1.FirstDisplayedScrollingRowIndex = RowIndex - 4
                 Else

@@ -4,7 +4,7 @@ Imports System.IO
 Partial Public Class frmBinaryViewer
     Inherits System.Windows.Forms.Form
 
-    Dim b_SkipGrid As Boolean
+    Dim b_SkipGrid As Boolean = True
     Dim Add_New As Boolean
     Dim Current_INI_OSID As String
     Dim Current_MAP_Number As String
