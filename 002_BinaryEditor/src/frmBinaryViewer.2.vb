@@ -511,7 +511,7 @@ Partial Public Class frmBinaryViewer
         Next
 
         For I = 0 To CncTableRowCount - 1
-            DataGridView2.Rows.Add("row" & I.ToString, "Row " & I.ToString)
+            DataGridView2.Rows.Add()
             If StoredRowHeaders Then
                 DataGridView2.Rows(I).HeaderCell.Value = RowHeaders(I)
             Else

@@ -135,9 +135,8 @@ Partial Public Class frmBinaryViewer
         '========================================================
         For Y = 0 To NumOfColumns - 1
         
-            ' The two strings become the first two cell values of the new row. The value loop
-            ' overwrites the cells it reaches.
-            DataGridView2.Rows.Add("row" & Y.ToString, "Row " & Y.ToString)
+            ' The row starts empty; the value loop fills the cells it reaches.
+            DataGridView2.Rows.Add()
             If colHeaders Then
                 DataGridView2.Rows(Y).HeaderCell.Value = ColumnHeaders_Array(Y)
             Else

@@ -83,7 +83,7 @@ Partial Public Class frmBinaryViewer
                 'Save
                 If MessageBox.Show("Do you want to save your changes to the database?", "Save Changes", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                     ' A failed save only cancels loading if the user answers No.
-                    If Not UpdateDataset(dsTableData, DatabaseLocation) Then
+                    If UpdateDataset(dsTableData, DatabaseLocation) Then
                         If MessageBox.Show("There was an error saving to the database." & vbNewLine & "You should restart the program before opening another binary file" & vbNewLine & vbNewLine & "Do you still want to open the other binary file?", "Error", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then
                             Cancel = True
                         End If
