@@ -1,4 +1,5 @@
 ' Tests of the forms of issue 7, each through the menu or caller that opens it.
+<Collection("DatabaseLocation")>
 Public Class FormsTests
 
     ' Runs a UI job on its own STA thread, the way the program runs its forms.
@@ -31,6 +32,33 @@ Public Class FormsTests
         Finally
             tm.Dispose()
         End Try
+    End Sub
+
+    ' Clicks the button of the given answer ("OK", "Yes", ...) on an open message box.
+    Private Shared Sub AnswerMessageBox(ByVal f As Form, ByVal answer As String)
+        If f.GetType.Name <> "MessageBoxForm" Then Exit Sub
+        For Each b As Button In f.Controls.OfType(Of Button)()
+            If b.Text.Replace("&", "") = answer Then b.PerformClick()
+        Next
+    End Sub
+
+    ' A new main database from the shipped schema, made the current one, with dsTableData empty.
+    Private Shared Function NewDatabase() As String
+        Dim Db As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".mdb")
+        Dim Schema As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../src/Schema/TTDB.sql")
+        Diagnostics.Process.Start("sqlite3", Db & " "".read " & Schema & """").WaitForExit()
+        BinaryEditor.mDatabase.DatabaseLocation = Db
+        BinaryEditor.mDatabase.FillDataset("Empty", True)
+        Return Db
+    End Function
+
+    Private Shared Sub AddDefinition(ByVal name As String)
+        Dim Row As DataRow = BinaryEditor.mDatabase.dsTableData.Tables(0).NewRow
+        For Each c As DataColumn In Row.Table.Columns
+            If c.ColumnName <> "Index" Then Row(c) = If(c.DataType Is GetType(String), "x", CObj(1))
+        Next
+        Row("TableName") = name
+        Row.Table.Rows.Add(Row)
     End Sub
 
     ' Opens the MDI child that a menu item of an unshown main window creates, in a shown host.
@@ -77,6 +105,81 @@ Public Class FormsTests
                  Assert.Equal("-1", viewer.DataGridView1.Rows(1).Cells(0).Value)
                  Assert.Null(viewer.DataGridView1.Rows(2).Cells(0).Value)
                  viewer.Dispose() : main.Dispose()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Options_FactorListAddEditAndCancel()
+        OnUi(Sub()
+                 Dim d As New BinaryEditor.diaOptions
+                 d.Show()
+                 Dim before As Integer = d.ListBox1.Items.Count
+                 WhileOpen(Of BinaryEditor.frmEditMultiplier)(Sub(f)
+                                                                  f.TextBox1.Text = "0.5"
+                                                                  f.OK_Button.PerformClick()
+                                                              End Sub, AddressOf d.Button3.PerformClick)
+                 d.ListBox1.SelectedItem = "0.5"
+                 Dim shown As String = ""
+                 WhileOpen(Of BinaryEditor.frmEditMultiplier)(Sub(f)
+                                                                  shown = f.TextBox1.Text
+                                                                  f.TextBox1.Text = "0.75"
+                                                                  f.OK_Button.PerformClick()
+                                                              End Sub, Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.ListBox1, {EventArgs.Empty}))
+                 Assert.Equal("0.5", shown)
+                 WhileOpen(Of BinaryEditor.frmEditMultiplier)(Sub(f)
+                                                                  f.TextBox1.Text = "9"
+                                                                  f.Cancel_Button.PerformClick()
+                                                              End Sub, AddressOf d.Button3.PerformClick)
+                 Assert.Equal(before + 1, d.ListBox1.Items.Count)
+                 Assert.Contains("0.75", d.ListBox1.Items.Cast(Of String))
+                 d.Dispose()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveTable_DuplicateNameAsksForANewName()
+        OnUi(Sub()
+                 NewDatabase()
+                 AddDefinition("Spark Table")
+                 Dim v As New BinaryEditor.frmBinaryViewer
+                 v.Show()
+                 ' Set when a binary is loaded.
+                 GetType(BinaryEditor.frmBinaryViewer).GetField("Current_MAP_Number", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(v, "1")
+                 v.Button2.PerformClick()
+                 v.TextBox1.Text = "01000" : v.TextBox3.Text = "1" : v.TextBox4.Text = "1" : v.TextBox6.Text = "1" : v.TextBox7.Text = "1"
+                 v.TextBox5.Text = "Spark Table"
+                 Dim shown As String = ""
+                 WhileOpen(Of Form)(Sub(f)
+                                        AnswerMessageBox(f, "Yes")
+                                        If TypeOf f Is BinaryEditor.frmEditMultiplier Then
+                                            Dim e = DirectCast(f, BinaryEditor.frmEditMultiplier)
+                                            shown = e.TextBox1.Text
+                                            e.TextBox1.Text = "Spark Table 2"
+                                            e.OK_Button.PerformClick()
+                                        End If
+                                    End Sub, AddressOf v.Button2.PerformClick)
+                 Assert.Equal("Spark Table", shown)
+                 Assert.Equal(1, BinaryEditor.mDatabase.dsTableData.Tables(0).Select("TableName = 'Spark Table 2'").Length)
+                 v.Dispose()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateDataset_MoreThan50ChangesShowsProgress()
+        OnUi(Sub()
+                 Dim Db As String = NewDatabase()
+                 For i As Integer = 1 To 51
+                     AddDefinition("T" & i.ToString)
+                 Next
+                 Dim progress As String = ""
+                 Dim failed As Boolean = True
+                 WhileOpen(Of Form)(Sub(f)
+                                        AnswerMessageBox(f, "OK")
+                                        If TypeOf f Is BinaryEditor.ProgressDialog Then progress = DirectCast(f, BinaryEditor.ProgressDialog).Label1.Text
+                                    End Sub, Sub() failed = BinaryEditor.mDatabase.UpdateDataset(BinaryEditor.mDatabase.dsTableData, Db))
+                 Assert.False(failed)
+                 Assert.Matches("^\d+ of 51$", progress)
+                 Assert.False(BinaryEditor.mDatabase.dsTableData.HasChanges)
              End Sub)
     End Sub
 
