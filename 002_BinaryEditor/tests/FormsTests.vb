@@ -145,6 +145,7 @@ Public Class FormsTests
                  v.Show()
                  ' Set when a binary is loaded.
                  GetType(BinaryEditor.frmBinaryViewer).GetField("Current_MAP_Number", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(v, "1")
+                 v.TabControl1.SelectedTab = v.TabPage3
                  v.Button2.PerformClick()
                  v.TextBox1.Text = "01000" : v.TextBox3.Text = "1" : v.TextBox4.Text = "1" : v.TextBox6.Text = "1" : v.TextBox7.Text = "1"
                  v.TextBox5.Text = "Spark Table"
@@ -171,15 +172,17 @@ Public Class FormsTests
                  For i As Integer = 1 To 51
                      AddDefinition("T" & i.ToString)
                  Next
+                 ' A row that cannot be saved brings up an error box, which holds the save at
+                 ' its last row while the progress window is looked at.
+                 BinaryEditor.mDatabase.dsTableData.Tables(0).Rows(50)("Factor") = DBNull.Value
                  Dim progress As String = ""
-                 Dim failed As Boolean = True
                  WhileOpen(Of Form)(Sub(f)
-                                        AnswerMessageBox(f, "OK")
                                         If TypeOf f Is BinaryEditor.ProgressDialog Then progress = DirectCast(f, BinaryEditor.ProgressDialog).Label1.Text
-                                    End Sub, Sub() failed = BinaryEditor.mDatabase.UpdateDataset(BinaryEditor.mDatabase.dsTableData, Db))
-                 Assert.False(failed)
-                 Assert.Matches("^\d+ of 51$", progress)
-                 Assert.False(BinaryEditor.mDatabase.dsTableData.HasChanges)
+                                        AnswerMessageBox(f, "OK")
+                                    End Sub, Sub() BinaryEditor.mDatabase.UpdateDataset(BinaryEditor.mDatabase.dsTableData, Db))
+                 Assert.Equal("50 of 51", progress)
+                 Dim count As New Diagnostics.ProcessStartInfo("sqlite3", Db & " ""select count(*) from TableData""") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+                 Assert.Equal("50", Diagnostics.Process.Start(count).StandardOutput.ReadToEnd.Trim)
              End Sub)
     End Sub
 
