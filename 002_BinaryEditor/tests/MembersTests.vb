@@ -104,6 +104,7 @@ Public Class MembersTests
             mDatabase.CopyToDatabase_DataTables(Source, Db, 9999, True)
         End Using
         Assert.Equal("8", Sql(Db, "select count(*) from TableData"))
+        File.Delete(Source)
     End Sub
 
     ' Add OSID to MAP Data table: the grid loads OSIDData and saves an edit when closed.
