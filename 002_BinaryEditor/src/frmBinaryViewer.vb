@@ -268,11 +268,11 @@ Partial Public Class frmBinaryViewer
             Text = "Binary Table Locator - " & Current_Binary_File
 
             CurrentFileLength = Current_Binary_File.Length
-            LastPos = Current_Binary_File.LastIndexOf("\")
+            LastPos = Current_Binary_File.LastIndexOfAny(New Char() {"\"c, "/"c})
 
             PathLength = CurrentFileLength - LastPos
 
-            ' Saves the folder with its trailing backslash, since LastPos + 1 includes it.
+            ' Saves the folder with its trailing separator, since LastPos + 1 includes it.
             readINI.ReadINI.writeINI(Application.StartupPath & "\options.ini", "Paths", "Default_Binary_Path", Current_Binary_File.Substring(0, LastPos + 1))
 
             Current_BIN_OSID = Get_OSID(Current_Binary_File, False)

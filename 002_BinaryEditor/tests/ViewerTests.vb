@@ -47,6 +47,7 @@ Public Class ViewerTests
         Assert.EndsWith(": 99", v.ToolStripStatusLabel2.Text)
         Assert.Equal({"Checksum", "Fan 1 On Temp", "Idle Spark Offset", "OSID", "PE Enable TPS", "Spark Advance"}, v.CheckedListBox1.Items.Cast(Of String))
         Assert.Equal(2, v.TreeView1.Nodes("Spark").Nodes("Base Timing").Nodes.Count)
+        Assert.Equal(Dir & "/", readINI.ReadINI.sGetINI(Application.StartupPath & "/options.ini", "Paths", "Default_Binary_Path", ""))
 
         Dim Second As String = Path.Combine(Dir, "b.bin")
         Bytes(&H4000) = &HAB ' outside the checksum's sum
