@@ -4,20 +4,10 @@ Public Class DatabaseTests
 
     ''' <summary>A new database: the main schema (Schema/TTDB.sql) when asked, then the given SQL.</summary>
     Private Shared Function NewDatabase(ByVal sql As String, Optional ByVal mainSchema As Boolean = True) As String
-        Dim Db As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".mdb")
-        Dim SqlFile As String = Db & ".sql"
-        File.WriteAllText(SqlFile, If(mainSchema, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../src/Schema/TTDB.sql")), "") & sql)
-        Diagnostics.Process.Start("sqlite3", Db & " "".read " & SqlFile & """").WaitForExit()
-        File.Delete(SqlFile)
+        Dim Db As String = If(mainSchema, TestDatabase.NewDatabase, Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".mdb"))
+        TestDatabase.Sql(Db, sql)
         BinaryEditor.mDatabase.DatabaseLocation = Db
         Return Db
-    End Function
-
-    Private Shared Function Query(ByVal db As String, ByVal sql As String) As String
-        Dim p As Diagnostics.Process = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("sqlite3", db & " """ & sql & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim Result As String = p.StandardOutput.ReadToEnd.Trim
-        p.WaitForExit()
-        Return Result
     End Function
 
     <Fact>
@@ -31,7 +21,7 @@ Public Class DatabaseTests
     Public Sub DeleteTableFromDatabase_RemovesTheRowAndIsFalseWhenNoRowMatches()
         Dim Db As String = NewDatabase("INSERT INTO TableData (MapNumber, TableName) VALUES (1, 'A'), (1, 'B');")
         Assert.True(BinaryEditor.mDatabase.DeleteTableFromDatabase(1))
-        Assert.Equal("B", Query(Db, "select group_concat(TableName) from TableData"))
+        Assert.Equal("B", Sql(Db, "select group_concat(TableName) from TableData"))
         Assert.False(BinaryEditor.mDatabase.DeleteTableFromDatabase(1))
     End Sub
 
@@ -39,7 +29,7 @@ Public Class DatabaseTests
     Public Sub VerifyFields_TableData_AddsTheMissingDateFields()
         Dim Db As String = NewDatabase("CREATE TABLE TableData ([Index] INTEGER PRIMARY KEY, MapNumber INTEGER, TableName TEXT);", False)
         Assert.True(BinaryEditor.mDatabase.VerifyFields_TableData(Db))
-        Assert.Equal("Index,MapNumber,TableName,DateAdded,LastModified", Query(Db, "select group_concat(name) from pragma_table_info('TableData')"))
+        Assert.Equal("Index,MapNumber,TableName,DateAdded,LastModified", Sql(Db, "select group_concat(name) from pragma_table_info('TableData')"))
         Assert.True(BinaryEditor.mDatabase.VerifyFields_TableData(Db))
     End Sub
 
@@ -60,7 +50,7 @@ Public Class DatabaseTests
         BinaryEditor.mDatabase.CompactDatabase()
         Assert.True(New FileInfo(Db).Length < Before)
         Assert.False(File.Exists(Db & ".tmp"))
-        Assert.Equal("1", Query(Db, "select count(*) from TableData"))
+        Assert.Equal("1", Sql(Db, "select count(*) from TableData"))
     End Sub
 
 End Class

@@ -44,9 +44,7 @@ Public Class FormsTests
 
     ' A new main database from the shipped schema, made the current one, with dsTableData empty.
     Private Shared Function NewDatabase() As String
-        Dim Db As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".mdb")
-        Dim Schema As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../src/Schema/TTDB.sql")
-        Diagnostics.Process.Start("sqlite3", Db & " "".read " & Schema & """").WaitForExit()
+        Dim Db As String = TestDatabase.NewDatabase()
         BinaryEditor.mDatabase.DatabaseLocation = Db
         BinaryEditor.mDatabase.FillDataset("Empty", True)
         Return Db
@@ -181,8 +179,7 @@ Public Class FormsTests
                                         AnswerMessageBox(f, "OK")
                                     End Sub, Sub() BinaryEditor.mDatabase.UpdateDataset(BinaryEditor.mDatabase.dsTableData, Db))
                  Assert.Equal("50 of 51", progress)
-                 Dim count As New Diagnostics.ProcessStartInfo("sqlite3", Db & " ""select count(*) from TableData""") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-                 Assert.Equal("50", Diagnostics.Process.Start(count).StandardOutput.ReadToEnd.Trim)
+                 Assert.Equal("50", Sql(Db, "select count(*) from TableData"))
              End Sub)
     End Sub
 

@@ -46,15 +46,11 @@ Public Class MembersTests
         mDatabase.dsTableData.Tables(0).Rows(1)("Units") = "us"
         main.ChangesNotSavedToTheDatabaseToolStripMenuItem.PerformClick()
         Assert.Equal(1, CType(CType(main.MdiChildren(1), frmDataGridView1).DataGridView1.DataSource, DataTable).Rows.Count)
-        Using New Answers(DialogResult.OK)
-            main.TestButtonToolStripMenuItem.PerformClick()
-        End Using
+        Answering(AddressOf main.TestButtonToolStripMenuItem.PerformClick, "OK")
         Assert.Equal("us", Sql(Db, "select Units from TableData where TableName = 'Fuel A'"))
 
         mDatabase.dsTableData.Tables(0).Rows(1)("Units") = "s"
-        Using New Answers(DialogResult.Yes, DialogResult.OK)
-            main.CancelDatasetChangesToolStripMenuItem.PerformClick()
-        End Using
+        Answering(AddressOf main.CancelDatasetChangesToolStripMenuItem.PerformClick, "Yes", "OK")
         Assert.Equal("us", mDatabase.dsTableData.Tables(0).Rows(1)("Units"))
         Assert.False(mDatabase.dsTableData.HasChanges)
     End Sub
@@ -69,10 +65,8 @@ Public Class MembersTests
         Dim refuse As FormClosingEventHandler = Sub(sender, e) e.Cancel = True
         AddHandler keeper.FormClosing, refuse
         keeper.Show()
-        Using answers As New Answers(DialogResult.Yes, DialogResult.OK)
-            GetType(MDIParent1).GetMethod("MDIParent1_FormClosing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {main, New FormClosingEventArgs(CloseReason.UserClosing, False)})
-            Assert.Equal("Save Changes", answers.Captions(0))
-        End Using
+        Dim captions As String = Answering(Sub() GetType(MDIParent1).GetMethod("MDIParent1_FormClosing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {main, New FormClosingEventArgs(CloseReason.UserClosing, False)}), "Yes", "OK")
+        Assert.Equal("Save Changes", captions.Split("|"c)(0))
         RemoveHandler keeper.FormClosing, refuse
         keeper.Close()
         Assert.Equal("%", Sql(Db, "select Units from TableData where TableName = 'DHP Idle'"))
@@ -83,26 +77,18 @@ Public Class MembersTests
     ' and adds the others, and with 9999 adds every table.
     <Fact>
     Public Sub DatabaseUtilitiesChangeTableData()
-        Using New Answers(DialogResult.Yes, DialogResult.OK, DialogResult.OK)
-            Module1.ResetOkToExportFlags()
-        End Using
+        Answering(AddressOf Module1.ResetOkToExportFlags, "Yes", "OK", "OK")
         Assert.Equal("0|1|1|1", Sql(Db, "select group_concat(OKtoExport, '|') from (select OKtoExport from TableData order by TableName)"))
 
-        Using New Answers(DialogResult.OK)
-            mDatabase.FixCategoryError()
-        End Using
+        Answering(AddressOf mDatabase.FixCategoryError, "OK")
         Assert.Equal("0", Sql(Db, "select count(*) from TableData where MainCategory = 'Torque Managment'"))
 
         Dim Source As String = NewDatabase()
         AddTables(Source, "7, 'Fuel A', 'new', 'Fuel', 1", "7, 'New T', 'new', 'Fuel', 1", "9, 'Far', 'new', 'Fuel', 1")
-        Using New Answers(DialogResult.OK)
-            mDatabase.CopyToDatabase_DataTables(Source, Db, 7, True)
-        End Using
+        Answering(Sub() mDatabase.CopyToDatabase_DataTables(Source, Db, 7, True), "OK")
         Assert.Equal("DHP Idle rpm|Fuel A new|New T new|Other x|Spark B deg", Sql(Db, "select group_concat(TableName || ' ' || Units, '|') from (select * from TableData order by TableName)"))
 
-        Using New Answers(DialogResult.OK)
-            mDatabase.CopyToDatabase_DataTables(Source, Db, 9999, True)
-        End Using
+        Answering(Sub() mDatabase.CopyToDatabase_DataTables(Source, Db, 9999, True), "OK")
         Assert.Equal("8", Sql(Db, "select count(*) from TableData"))
         File.Delete(Source)
     End Sub
@@ -114,9 +100,7 @@ Public Class MembersTests
         Dim frm As New frmDataGridView1 With {.SQLStatement = "Select * from OSIDData order by OSID", .AllowGridAdd = True, .AllowGridEdit = True, .OpenDatasetWhenLoaded = True}
         frm.Show()
         CType(frm.DataGridView1.DataSource, DataTable).Rows(0)("Application") = "new"
-        Using New Answers(DialogResult.Yes, DialogResult.OK)
-            frm.Close()
-        End Using
+        Answering(AddressOf frm.Close, "Yes", "OK")
         Assert.Equal("new", Sql(Db, "select Application from OSIDData where OSID = 12345"))
     End Sub
 
@@ -128,48 +112,6 @@ Public Class MembersTests
                 v(0) & "," & v(1) & ", '1F00', 1, 1," & v(2) & ", 0, 0, 1, '0', 1, '0', 'd'," & v(3) & ", 'Main'," & v(4) & ")")
         Next
     End Sub
-
-    Private Shared Function NewDatabase() As String
-        Dim path As String = IO.Path.GetTempFileName()
-        File.Delete(path)
-        Sql(path, ".read " & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../src/Schema/TTDB.sql"))
-        Return path
-    End Function
-
-    ''' <summary>Runs SQL in the sqlite3 shell and returns what it prints.</summary>
-    Private Shared Function Sql(ByVal path As String, ByVal text As String) As String
-        Dim p As Process = Process.Start(New ProcessStartInfo("sqlite3", path & " """ & text & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim result As String = p.StandardOutput.ReadToEnd.Trim
-        p.WaitForExit()
-        Return result
-    End Function
-
-    ''' <summary>Answers the message boxes of this thread in order and keeps their captions.</summary>
-    Private Class Answers
-        Implements IDisposable
-        Private WithEvents Timer As New Windows.Forms.Timer With {.Interval = 20}
-        Private ReadOnly Results As Queue(Of DialogResult)
-        Public ReadOnly Captions As New List(Of String)
-
-        Public Sub New(ByVal ParamArray results() As DialogResult)
-            Me.Results = New Queue(Of DialogResult)(results)
-            Timer.Start()
-        End Sub
-
-        Private Sub Answer() Handles Timer.Tick
-            For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                If f.Modal AndAlso Not f.InvokeRequired AndAlso f.GetType.Name = "MessageBoxForm" Then
-                    Captions.Add(f.Text)
-                    f.DialogResult = If(Results.Count > 0, Results.Dequeue, DialogResult.Cancel)
-                End If
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Timer.Dispose()
-            Assert.Equal(0, Results.Count)
-        End Sub
-    End Class
 End Class
 
 <CollectionDefinition("Members", DisableParallelization:=True)>

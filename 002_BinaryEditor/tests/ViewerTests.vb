@@ -14,7 +14,7 @@ Public Class ViewerTests
     Public Sub New()
         Directory.CreateDirectory(Dir)
         File.WriteAllBytes(Bin, Bytes)
-        Sql(".read " & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../src/Schema/TTDB.sql"))
+        Sql(".read " & Schema("TTDB.sql"))
         Sql("insert into TableData (MapNumber, TableName, StartPosition, ElementSize, Factor, Units, DisplayWholeNumbers, AllowNegative, ColumnCount, ColumnHeaders, RowCount, RowHeaders, TableDescription, MainCategory, SubCategory, OKtoExport) values " &
             "(99, 'Spark Advance', '10000', 2, 0.5, 'Degrees', 0, 1, 4, '400,800,1200,1600', 3, '20,40,60', '', 'Spark', 'Base Timing', 1), " &
             "(99, 'Idle Spark Offset', '10040', 2, 1, 'Option', 0, 1, 4, '', 1, '', '', 'Spark', 'Base Timing', 0), " &
@@ -199,7 +199,7 @@ Public Class ViewerTests
     Public Sub CalibrationFile_ImportPropertiesExportAndLoad()
         Dim v As frmBinaryViewer = Open(Bin)
         Dim Dhp As String = Path.Combine(Dir, "dhp.dbf"), Ini As String = Path.Combine(Dir, "cal.ini"), List As String = Path.Combine(Dir, "list.txt")
-        Sql(".read " & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../src/Schema/DHP.sql"), Dhp)
+        Sql(".read " & Schema("DHP.sql"), Dhp)
         Sql("insert into OSData (intDevID, strVinMake, strVinModel, chrVinEngine, intPCMID, chrVinYear) values (7, '1G1', 'F', 'G', 9352809, 'W'); " &
             "insert into CalCategories (txtCalCategory) values ('Spark'); insert into CalSubCategories (txtCalSubCategory) values ('Base Timing'); " &
             "insert into CalParameters (intDevID, txtCalParameterTitle, intCalCategory, intCalSubCategory, dblCalMinValue, dblCalIncrementValue, intColumnCount, intRowCount, txtHexAddress, txtUnits, intLength) " &
@@ -263,57 +263,6 @@ Public Class ViewerTests
         c.GetType.GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType}, Nothing).Invoke(c, {e})
     End Sub
 
-    ''' <summary>
-    ''' Runs a job while the modal boxes it opens are answered in turn: a path fills a file dialog,
-    ''' "=text" fills an input box, an Action gets the form, other text names the button to press.
-    ''' Returns the captions of the boxes, joined by "|"; every answer must be used, and no other box
-    ''' may come up.
-    ''' </summary>
-    Private Shared Function Answering(ByVal job As Action, ByVal ParamArray answers() As Object) As String
-        Dim Left As New Queue(Of Object)(answers), Seen As New List(Of Form), Captions As New List(Of String), Unexpected As New List(Of String)
-        Dim Tick As EventHandler = Sub()
-                                       For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible AndAlso Not Seen.Contains(x)).ToArray
-                                           Seen.Add(f)
-                                           Captions.Add(f.Text)
-                                           If Left.Count = 0 Then Unexpected.Add(f.Text)
-                                           Dim a As Object = If(Left.Count > 0, Left.Dequeue, "Cancel"), Form As Form = f
-                                           ' Answered after this tick, so that a box the answer opens gets its own.
-                                           f.BeginInvoke(Sub() Answer(Form, a))
-                                       Next
-                                   End Sub
-        Using Timer As New Timer With {.Interval = 50}
-            AddHandler Timer.Tick, Tick
-            Timer.Start()
-            job()
-        End Using
-        Assert.Empty(Left)
-        Assert.Empty(Unexpected)
-        Return String.Join("|", Captions)
-    End Function
-
-    Private Shared Sub Answer(ByVal f As Form, ByVal a As Object)
-        Dim Controls As List(Of Control) = AllControls(f)
-        If TypeOf a Is Action(Of Form) Then
-            CType(a, Action(Of Form))(f)
-            Return
-        ElseIf CStr(a).StartsWith("/") Or CStr(a).StartsWith("=") Then
-            Dim Box As Control = If(CStr(a).StartsWith("/"), Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown), Controls.OfType(Of TextBox).FirstOrDefault)
-            If Box IsNot Nothing Then Box.Text = CStr(a).TrimStart("="c)
-            a = If(CStr(a).StartsWith("="), "OK", If(Controls.OfType(Of Button).Any(Function(b) b.Text = "Open"), "Open", "Save"))
-        End If
-        Dim Button As Button = Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = CStr(a))
-        If Button Is Nothing Then f.Close() Else Button.PerformClick()
-    End Sub
-
-    Private Shared Function AllControls(ByVal c As Control) As List(Of Control)
-        Dim Result As New List(Of Control)
-        For Each k As Control In c.Controls
-            Result.Add(k)
-            Result.AddRange(AllControls(k))
-        Next
-        Return Result
-    End Function
-
     Private Shared Sub Pump(ByVal done As Func(Of Boolean))
         Dim Until As Date = Now.AddSeconds(10)
         Do Until done() OrElse Now > Until
@@ -351,9 +300,6 @@ Public Class ViewerTests
     End Function
 
     Private Function Sql(ByVal text As String, Optional ByVal database As String = Nothing) As String
-        Dim p As Process = Process.Start(New ProcessStartInfo("sqlite3", If(database, Db) & " """ & text & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim Result As String = p.StandardOutput.ReadToEnd.Trim
-        p.WaitForExit()
-        Return Result
+        Return TestDatabase.Sql(If(database, Db), text)
     End Function
 End Class
