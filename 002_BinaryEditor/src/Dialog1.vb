@@ -24,6 +24,8 @@ Public Class Dialog1
 
     Private Sub Dialog1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        ' No device is chosen until OK finds one, so a cancel leaves CalNumber at 0.
+        Module1.CalNumber = 0
         Get_Data(True)
 
     End Sub
@@ -50,7 +52,7 @@ Public Class Dialog1
         Dim MyDataReader As System.Data.OleDb.OleDbDataReader = MyCommand.ExecuteReader()
 
         Dim counter As Integer
-        Dim selectedindex As Integer
+        Dim selectedindex As Integer = -1
 
         Do While MyDataReader.Read()
             'Add each returned PCM ID to the PCM box on the form
@@ -74,7 +76,7 @@ Public Class Dialog1
             End If
         Loop
 
-        If selectedindex > 0 Then
+        If selectedindex >= 0 Then
             ComboBox1.SelectedIndex = selectedindex
         End If
 

@@ -576,6 +576,8 @@ Partial Public Class MDIParent1
             ' without the confirmation message.
             If Not dsTableData.Tables(0).DataSet.HasChanges() Then Exit Sub
             dsTableData.Tables(0).DataSet.RejectChanges()
+            ' The viewer rebuilds its list from the restored tables.
+            ResetListbox = True
             MessageBox.Show("Dataset changes have been canceled.", "Cancel Changes", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 

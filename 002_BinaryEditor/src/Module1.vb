@@ -766,12 +766,12 @@ Module Module1
         ' If it is not located in that path either, then set DatabaseLocation to "".
         If mDatabase.DatabaseLocation <> "" Then
             ' A configured path that no longer exists falls back to TTDB.mdb in the program
-            ' folder, and that path is written back to options.ini.
+            ' folder, and that path is written back to the options.ini section it is read from.
             If Not File.Exists(mDatabase.DatabaseLocation) Then
                 If File.Exists(Application.StartupPath & "\TTDB.mdb") Then
                     MessageBox.Show("No database is available at the specified location." & vbCrLf & "The program will use the database located at:" & vbCrLf & Application.StartupPath & "\ttdb.mdb", "Database Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     mDatabase.DatabaseLocation = Application.StartupPath & "\TTDB.mdb"
-                    writeINI(Application.StartupPath & "\options.ini", "Paths", "DatabaseLocation", mDatabase.DatabaseLocation)
+                    writeINI(Application.StartupPath & "\options.ini", If(CBool(sGetINI(OptionsPath, "Flags", "INIStructureUpdated", CStr(False))), "DataBase", "Paths"), "DatabaseLocation", mDatabase.DatabaseLocation)
                 Else
                     ' With neither file present the location becomes "". That also blocks the
                     ' database options read below.

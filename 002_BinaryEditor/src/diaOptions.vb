@@ -223,6 +223,8 @@ Public Class diaOptions
         ' Val takes the leading number of the text, and text with no leading number gives 0.
         dEditDlg.sFactor = Val(ListBox1.Items(ListBox1.SelectedIndex).ToString)
         dEditDlg.ShowDialog()
+        ' The factor is the number at the start of the entered text, so text with no number gives 0.
+        dEditDlg.sFactor = Val(dEditDlg.sFactor)
 
         ' A factor of 0 means nothing was entered, so a zero factor can never be stored.
         If dEditDlg.sFactor <> 0 Then
@@ -242,6 +244,7 @@ Public Class diaOptions
         dEditDlg.Text = "Add Multiplier/Factor"
         dEditDlg.sFactor = 0
         dEditDlg.ShowDialog()
+        dEditDlg.sFactor = Val(dEditDlg.sFactor)
 
         ' As when editing, a result of 0 adds nothing.
         If dEditDlg.sFactor <> 0 Then

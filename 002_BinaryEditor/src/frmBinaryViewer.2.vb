@@ -175,7 +175,7 @@ Partial Public Class frmBinaryViewer
         End If
 
         ToolStripStatusLabel2.Text = "     C/F Map Number: " & Current_MAP_Number.ToString
-        ToolStripStatusLabel5.Text = "     Supported Tables: " & MaxTableIndex.ToString
+        ToolStripStatusLabel5.Text = "     Supported Tables: " & (MaxTableIndex + 1).ToString
 
         If Current_BIN_OSID <> "" Then
             ' Only the map numbers are compared, so OSIDs that share a map number give no warning.

@@ -445,6 +445,7 @@ FindTable:
         'Clears the form to add a new tableconfiguration.
         Add_New = True
         Button2.Text = "Save Table"
+        lblIndex.Text = ""
         TextBox10.Text = ""
         TextBox9.Text = ""
         TextBox8.Text = ""

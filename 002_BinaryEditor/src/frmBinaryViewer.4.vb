@@ -10,7 +10,7 @@ Partial Public Class frmBinaryViewer
     Private Form_Closing As Boolean
     Private Text_Changed As Boolean
     Private Edit_Table As Boolean
-    Private ini_path As String
+    Private ini_path As String = ""
 
     Friend WithEvents Button4 As System.Windows.Forms.Button
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox

@@ -128,6 +128,11 @@ Public Class FormsTests
                                                                   f.TextBox1.Text = "9"
                                                                   f.Cancel_Button.PerformClick()
                                                               End Sub, AddressOf d.Button3.PerformClick)
+                 ' Text with no number counts as nothing entered.
+                 WhileOpen(Of BinaryEditor.frmEditMultiplier)(Sub(f)
+                                                                  f.TextBox1.Text = "abc"
+                                                                  f.OK_Button.PerformClick()
+                                                              End Sub, AddressOf d.Button3.PerformClick)
                  Assert.Equal(before + 1, d.ListBox1.Items.Count)
                  Assert.Contains("0.75", d.ListBox1.Items.Cast(Of String))
                  d.Dispose()

@@ -31,9 +31,15 @@ Public Class IniTests
             Assert.True(d.RadioButton2.Checked)
             Assert.Equal(Db, d.TextBox4.Text)
             d.Close()
+
+            ' A location gone since is replaced by the program's own TTDB.mdb, with one box, once.
+            File.Move(Db, Application.StartupPath & "/TTDB.mdb")
+            Assert.Equal("Database Error", Answering(AddressOf BinaryEditor.Module1.Load_Defaults, "OK"))
+            Assert.Equal("", Answering(AddressOf BinaryEditor.Module1.Load_Defaults))
         Finally
             File.Delete(Options)
             File.Delete(Db)
+            File.Delete(Application.StartupPath & "/TTDB.mdb")
         End Try
     End Sub
 

@@ -45,6 +45,7 @@ Public Class ViewerTests
         Assert.Equal("0001", v.DataGridView1.Rows(1).HeaderCell.Value)
         Assert.Equal("BIN OSID: 9352809", v.ToolStripStatusLabel1.Text)
         Assert.EndsWith(": 99", v.ToolStripStatusLabel2.Text)
+        Assert.EndsWith("Supported Tables: 6", v.ToolStripStatusLabel5.Text)
         Assert.Equal({"Checksum", "Fan 1 On Temp", "Idle Spark Offset", "OSID", "PE Enable TPS", "Spark Advance"}, v.CheckedListBox1.Items.Cast(Of String))
         Assert.Equal(2, v.TreeView1.Nodes("Spark").Nodes("Base Timing").Nodes.Count)
         Assert.Equal(Dir & "/", readINI.ReadINI.sGetINI(Application.StartupPath & "/options.ini", "Paths", "Default_Binary_Path", ""))
@@ -193,23 +194,29 @@ Public Class ViewerTests
         Assert.Equal("Idle Spark Offset,00010040,,Spark,Base Timing, , , ,1, ,4, ,1, , ,2,", File.ReadAllText(Csv).TrimEnd)
     End Sub
 
-    ' Job 8: a calibration .ini is built from a DHP database, its properties edited and its table
-    ' list exported, and it is loaded as the configuration.
+    ' Job 8: a calibration .ini is built from a DHP database (the binary's OSID preselected, and a
+    ' cancel writes nothing), its properties edited and its table list exported, and it is loaded
+    ' as the configuration. Edit Config before any file shows the defaults.
     <Fact>
     Public Sub CalibrationFile_ImportPropertiesExportAndLoad()
         Dim v As frmBinaryViewer = Open(Bin)
+        Dim Osid As String = ""
+        Dim ReadOsid As Action(Of Form) = Sub(f)
+                                               Osid = CType(f, frm_Config_Properties).TextBox1.Text
+                                               f.Close()
+                                           End Sub
+        Answering(AddressOf v.Button11.PerformClick, ReadOsid)
+        Assert.Equal("00000000", Osid)
         Dim Dhp As String = Path.Combine(Dir, "dhp.dbf"), Ini As String = Path.Combine(Dir, "cal.ini"), List As String = Path.Combine(Dir, "list.txt")
         Sql(".read " & Schema("DHP.sql"), Dhp)
         Sql("insert into OSData (intDevID, strVinMake, strVinModel, chrVinEngine, intPCMID, chrVinYear) values (7, '1G1', 'F', 'G', 9352809, 'W'); " &
             "insert into CalCategories (txtCalCategory) values ('Spark'); insert into CalSubCategories (txtCalSubCategory) values ('Base Timing'); " &
             "insert into CalParameters (intDevID, txtCalParameterTitle, intCalCategory, intCalSubCategory, dblCalMinValue, dblCalIncrementValue, intColumnCount, intRowCount, txtHexAddress, txtUnits, intLength) " &
             "values (7, 'Main_Spark', 1, 1, -10, 0.5, 4, 3, '0x010000', 'Degrees', 2)", Dhp)
-        Dim PickDevice As Action(Of Form) = Sub(f)
-                                                 CType(f, Dialog1).ComboBox1.SelectedIndex = 0
-                                                 CType(f, Dialog1).OK_Button.PerformClick()
-                                             End Sub
-        Answering(AddressOf v.Button4.PerformClick, "OK", Dhp, "OK", Ini, PickDevice)
+        Answering(AddressOf v.Button4.PerformClick, "OK", Dhp, "OK", Ini, "OK")
         Assert.Equal({"1", "Main Spark", "10000", "yes", "Spark", "Base Timing"}, {"Table_Count", "Table_Name", "Start_Position", "Allow_Negatives", "Category", "SubCategory"}.Select(Function(k) readINI.ReadINI.sGetINI(Ini, If(k = "Table_Count", "Main", "1"), k, "")))
+        Answering(AddressOf v.Button4.PerformClick, "OK", Dhp, "OK", List, "Cancel")
+        Assert.False(File.Exists(List))
 
         Dim Rename As Action(Of Form) = Sub(f)
                                              CType(f, frm_Config_Properties).TextBox3.Text = "Test Car"
@@ -229,6 +236,29 @@ Public Class ViewerTests
         Assert.Equal("Add Table", v.Button2.Text)
     End Sub
 
+    ' A table added and saved but not committed is offered for copy, not delete, and View > Cancel
+    ' Dataset Changes takes it out of the list.
+    <Fact>
+    Public Sub AddedTable_NotDeletableAndDroppedByCancelDatasetChanges()
+        Dim v As frmBinaryViewer = Open(Bin)
+        ClickItem(v, "Spark Advance")
+        v.TabControl1.SelectedTab = v.TabPage3
+        v.Button2.PerformClick()
+        v.TextBox5.Text = "Fan 2 On Temp"
+        DoubleClickCell(v, 0, &HFFE)
+        v.ComboBox3.SelectedItem = "kPa"
+        v.Button2.PerformClick()
+        v.Button8.PerformClick()
+        Assert.Equal("Copy", v.Button17.Text)
+        v.Button8.PerformClick()
+
+        Using main As New MDIParent1
+            Answering(AddressOf main.CancelDatasetChangesToolStripMenuItem.PerformClick, "Yes", "OK")
+            Pump(Function() Not Module1.ResetListbox)
+        End Using
+        Assert.DoesNotContain("Fan 2 On Temp", v.CheckedListBox1.Items.Cast(Of String))
+    End Sub
+
     ' Job 9: View > Sort Order, filled once a binary is open, reorders the list.
     <Fact>
     Public Sub SortOrder_ReordersTheList()
@@ -239,6 +269,24 @@ Public Class ViewerTests
             Pump(Function() Not Module1.ResetListbox)
         End Using
         Assert.Equal({"Spark Advance", "Idle Spark Offset", "Fan 1 On Temp", "PE Enable TPS", "Checksum", "OSID"}, v.CheckedListBox1.Items.Cast(Of String))
+    End Sub
+
+    ' Windows > Tile Vertical puts the viewer, as the main window opens it, beside two new windows,
+    ' with room for its grids.
+    <Fact>
+    Public Sub TileVertical_ViewerBesideTwoNewWindows()
+        EnableSortOrder = False ' as at the program's start; set by the other tests' binaries
+        Using main As New MDIParent1
+            Answering(AddressOf main.Show, "OK") ' no database in the test host's options.ini
+            Dim v As frmBinaryViewer = Global.BinaryEditor.My.MyProject.Forms.frmBinaryViewer
+            main.NewWindowToolStripMenuItem.PerformClick()
+            main.NewWindowToolStripMenuItem.PerformClick()
+            main.TileVerticalToolStripMenuItem.PerformClick()
+            Assert.True(v.Width < main.Width / 2)
+            ' Narrower than its row headers, a grid fails to draw its scroll bars.
+            Assert.InRange(v.DataGridView1.Width, v.DataGridView1.RowHeadersWidth, v.Width)
+            Assert.InRange(v.DataGridView2.Width, v.DataGridView2.RowHeadersWidth, v.Width)
+        End Using
     End Sub
 
     Private Function Open(ByVal file As String) As frmBinaryViewer
