@@ -743,7 +743,8 @@ Module Module1
         Default_Config_Path = sGetINI(OptionsPath, "Paths", "Default_Config_Path", Application.StartupPath)
         ' INIStructureUpdated chooses where the database settings live: the "Paths" section when
         ' it is False or missing, "DataBase" when it is True.
-        If Not CBool(sGetINI(OptionsPath, "Flags", "INIStructureUpdated", CStr(False))) Then
+        Dim StructureUpdated As Boolean = CBool(sGetINI(OptionsPath, "Flags", "INIStructureUpdated", CStr(False)))
+        If Not StructureUpdated Then
             mDatabase.DatabaseLocation = sGetINI(OptionsPath, "Paths", "DatabaseLocation", Application.StartupPath)
             mDatabase.UseDatabaseWhenAvailable = CBool(sGetINI(OptionsPath, "Paths", "UseDatabaseWhenAvailable", "False"))
         Else
@@ -771,7 +772,7 @@ Module Module1
                 If File.Exists(Application.StartupPath & "\TTDB.mdb") Then
                     MessageBox.Show("No database is available at the specified location." & vbCrLf & "The program will use the database located at:" & vbCrLf & Application.StartupPath & "\ttdb.mdb", "Database Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     mDatabase.DatabaseLocation = Application.StartupPath & "\TTDB.mdb"
-                    writeINI(Application.StartupPath & "\options.ini", If(CBool(sGetINI(OptionsPath, "Flags", "INIStructureUpdated", CStr(False))), "DataBase", "Paths"), "DatabaseLocation", mDatabase.DatabaseLocation)
+                    writeINI(Application.StartupPath & "\options.ini", If(StructureUpdated, "DataBase", "Paths"), "DatabaseLocation", mDatabase.DatabaseLocation)
                 Else
                     ' With neither file present the location becomes "". That also blocks the
                     ' database options read below.
