@@ -25,6 +25,7 @@ Module BinaryCompare
             .ShowDialog()
             If Not .FileName = "" Then
                 tmpBinary1 = .FileName
+                .FileName = "" ' a cancel of the second dialog leaves it empty
                 .Filter = "Binary Files (*.bin)|*.bin|All Files (*.*)|*.*"
                 .InitialDirectory = Default_Binary_Path
                 .ShowDialog()
@@ -331,7 +332,7 @@ Module BinaryCompare
                                 ' TestFiles_ListDetails says.
                                 sw.WriteLine("Table Name: " & TableName1)
                                 sw.WriteLine("     Table 1 Size: " & Bin1Size.ToString & "     Table 2 Size: " & Bin2Size.ToString)
-                                sw.WriteLine("     Table 1 Start Position: " & Bin1Start.ToString & "     Table 2 Start Position: " & Bin2Start)
+                                sw.WriteLine("     Table 1 Start Position: " & MyDataSet.Tables(0).Rows(I).Item("StartPosition") & "     Table 2 Start Position: " & MyDataSet.Tables(1).Rows(K).Item("StartPosition"))
                                 sw.WriteLine("     Tables are different sizes and can not be compared.")
                                 sw.WriteLine(" ")
                             End If

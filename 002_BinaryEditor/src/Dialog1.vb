@@ -75,6 +75,8 @@ Public Class Dialog1
 
             End If
         Loop
+        MyDataReader.Close()
+        connection.Close()
 
         If selectedindex >= 0 Then
             ComboBox1.SelectedIndex = selectedindex

@@ -95,6 +95,7 @@ Partial Public Class MDIParent1
                         If (reader2("txtCalParameterTitle") = "Good_Fuel_Spark") Then GFSLocation = reader2("txtHexAddress")
                         If (reader2("txtCalParameterTitle") = "MAF_Airflow_Table") Then MAFLocation = reader2("txtHexAddress")
                     End While
+                    reader2.Close()
                 Catch exep As Exception
                     MsgBox(exep.Message)
                 End Try

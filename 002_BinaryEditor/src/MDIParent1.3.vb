@@ -88,9 +88,9 @@ Partial Public Class MDIParent1
                     readINI.ReadINI.writeINI(opf.FileName, x.ToString, "Column_Count", "1")
                 End If
             Next
-        End If
 
-        MessageBox.Show("Finished repairing " & opf.FileName, "Finished", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("Finished repairing " & opf.FileName, "Finished", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
     End Sub
 
     Private Sub HexCalculatorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HexCalculatorToolStripMenuItem.Click
@@ -221,6 +221,7 @@ Partial Public Class MDIParent1
         opf.ShowDialog()
         If opf.FileName = "" Then Exit Sub
         file1 = opf.FileName
+        opf.FileName = "" ' a cancel of the second dialog leaves it empty
         opf.Title = "Second File"
         opf.ShowDialog()
         If opf.FileName = "" Then Exit Sub
@@ -608,6 +609,7 @@ Partial Public Class MDIParent1
 
         MessageBox.Show("Select the DESTINATION Database to import the tables from.")
 
+        Opf.FileName = "" ' a cancel of this dialog leaves it empty
 
         Opf.Filter = "Access Database file (*.mdb)|*.mdb|All files (*.*)|*.*"
         Opf.ShowDialog()
@@ -659,8 +661,8 @@ Partial Public Class MDIParent1
                 opf.InitialDirectory = DatabaseLocation
                 opf.FileName = DatabaseLocation
             End If
-            opf.ShowDialog()
-            If opf.FileName <> "" Then
+            ' FileName is already set here, so only the dialog's result tells a cancel.
+            If opf.ShowDialog() = DialogResult.OK Then
                 ' The .bec file chosen first is passed as the source, and the .mdb chosen second
                 ' as the target.
                 ImportTablefromCSV(strTablesFile, opf.FileName)

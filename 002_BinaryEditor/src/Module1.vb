@@ -151,9 +151,9 @@ Module Module1
         Dim i As Int16
         Dim UpdateString As String = ""
         FieldName = strFields.Split(",")
-        Values = strValues.Split(",")
+        Values = Text.RegularExpressions.Regex.Split(strValues, ",(?=(?:[^']*'[^']*')*[^']*$)")
 
-        ' Both lists are split on every comma, including commas inside quoted values. Any count
+        ' Values are split on the commas outside quotes, so 'a, b' stays one value. Any count
         ' mismatch returns "".
         If UBound(FieldName) = UBound(Values) Then
             For i = 0 To UBound(FieldName)
@@ -379,10 +379,10 @@ Module Module1
             data = Dir(Default_Config_Path & "\*.ini", FileAttribute.Normal)
 
             Do While Not data = ""
-                ' Only the file name is upper-cased, so "map 96" in a name also matches. The test
-                ' is a substring match, so the first name in listing order that contains the text
-                ' wins.
-                If data.ToUpper.Contains("MAP " & MapNum.ToString) Then
+                ' Only the file name is upper-cased, so "map 96" in a name also matches. The number
+                ' must not go on in another digit, so "MAP 10" does not match "MAP 1001". The first
+                ' name in listing order that matches wins.
+                If Text.RegularExpressions.Regex.IsMatch(data.ToUpper, "MAP " & MapNum.ToString & "(\D|$)") Then
                     If ReturnFullPath Then
                         Filename = Default_Config_Path & "\" & data
                     Else
@@ -1020,7 +1020,7 @@ Module Module1
             Exit Sub
         Else
             ' Keeps the folder part without its trailing backslash: "C:\cal\a.ini" gives "C:\cal".
-            tbl_ImportPath = ofd.FileName.Substring(0, ofd.FileName.Length - (ofd.FileName.Length - ofd.FileName.LastIndexOf("\")))
+            tbl_ImportPath = ofd.FileName.Substring(0, ofd.FileName.Length - (ofd.FileName.Length - ofd.FileName.LastIndexOfAny({"\"c, "/"c})))
             oFileName = ofd.FileName
         End If
 
@@ -1029,7 +1029,8 @@ Module Module1
         sfd.FileName = ofd.FileName.Substring(0, ofd.FileName.Length - 4) & ".txt"
         sfd.Filter = "Text Files (*.txt)|*.txt"
         sfd.InitialDirectory = tbl_ExportPath
-        sfd.ShowDialog()
+        ' The suggested name stays in FileName when the dialog is cancelled.
+        If sfd.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         wFileName = ""
         ExportAll = False
@@ -1037,7 +1038,7 @@ Module Module1
         If sfd.FileName = "" Then
             Exit Sub
         Else
-            tbl_ExportPath = sfd.FileName.Substring(0, sfd.FileName.Length - (sfd.FileName.Length - sfd.FileName.LastIndexOf("\")))
+            tbl_ExportPath = sfd.FileName.Substring(0, sfd.FileName.Length - (sfd.FileName.Length - sfd.FileName.LastIndexOfAny({"\"c, "/"c})))
             result = sfd.FileName
 
         End If
@@ -1129,6 +1130,8 @@ Module Module1
             writeINI(result, OSID, "TableCount", FileNumber.ToString)
 
             MessageBox.Show("Finished exporting " & FileNumber.ToString & " out of " & TableCount.ToString & " tables to " & vbCrLf & result, "Finished Export", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            pb.Close()
         End If
     End Sub
 

@@ -39,12 +39,12 @@ Public Class diaBinaryCalc
         CheckedListBox2.Items.Clear()
         For I = 1 To FactorCount
             TempFact = CType(readINI.ReadINI.sGetINI(OptionsPath, "FactorList", I.ToString, 0), Single)
-            ' An entry that reads as 0 adds no list row and leaves its slot unchanged.
+            ' An entry that reads as 0 adds no list row and takes no slot, so slot N is list row N - 1.
             If TempFact = 0 Then
                 'do nothing
             Else
-                FactorList(I) = TempFact
-                CheckedListBox2.Items.Add(FactorList(I))
+                FactorList(CheckedListBox2.Items.Count + 1) = TempFact
+                CheckedListBox2.Items.Add(TempFact)
 
             End If
 
@@ -63,7 +63,8 @@ Public Class diaBinaryCalc
 
         Dim TempNum As Single
 
-        FactorCount = CType(readINI.ReadINI.sGetINI(OptionsPath, "FactorList", "FactorCount", 0), Integer)
+        ' One result per listed factor.
+        FactorCount = CheckedListBox2.Items.Count
 
         'Get Value to Change to Hex
         Value = Val(TextBox1.Text)
@@ -113,15 +114,15 @@ Public Class diaBinaryCalc
         TextBox1.SelectionStart = 0
         TextBox1.SelectionLength = TextBox1.Text.Length
 
-        CheckedListBox1.SetSelected(CurrLevel, True)
+        If CheckedListBox1.Items.Count > 0 Then CheckedListBox1.SetSelected(CurrLevel, True)
 
 
     End Sub
 
     Private Sub CheckedListBox2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckedListBox2.MouseUp
 
-        ' Shows the stored text for the clicked factor, read from key row + 1.
-        TextBox3.Text = CType(readINI.ReadINI.sGetINI(OptionsPath, "FactorList", (CheckedListBox2.SelectedIndex + 1).ToString, 0), String)
+        ' Shows the clicked factor.
+        TextBox3.Text = CStr(CheckedListBox2.SelectedItem)
 
         ' The rows are synced only when every factor row has a matching result row.
         If CheckedListBox1.Items.Count < CheckedListBox2.Items.Count Then
@@ -139,7 +140,7 @@ Public Class diaBinaryCalc
 
         'get current factor list here
         Dim FactorCount As Integer
-        FactorCount = CType(readINI.ReadINI.sGetINI(OptionsPath, "FactorList", "FactorCount", 0), Integer)
+        FactorCount = CheckedListBox2.Items.Count
 
         Dim Data As Single
 
@@ -201,7 +202,7 @@ Public Class diaBinaryCalc
         TextBox1.SelectionLength = TextBox1.Text.Length
 
         'Select which one is needed
-        CheckedListBox1.SetSelected(CurrLevel, True)
+        If CheckedListBox1.Items.Count > 0 Then CheckedListBox1.SetSelected(CurrLevel, True)
 
     End Sub
 

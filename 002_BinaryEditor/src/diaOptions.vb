@@ -171,7 +171,7 @@ Public Class diaOptions
             CheckBox3.Enabled = False
         End If
 
-        CheckBox2.Checked = readINI.ReadINI.sGetINI(OptionsPath, "DataBase", "UseDatabaseWhenAvailable", "False")
+        CheckBox2.Checked = readINI.ReadINI.sGetINI(OptionsPath, If(INI_Structure_Updated, "DataBase", "Paths"), "UseDatabaseWhenAvailable", "False")
         CheckBox6.Checked = readINI.ReadINI.sGetINI(OptionsPath, "DataBase", "CompactOnExit", "False")
         CheckBox7.Checked = readINI.ReadINI.sGetINI(OptionsPath, "DataBase", "DontAsk", "False")
 
@@ -203,9 +203,8 @@ Public Class diaOptions
         Flist = readINI.ReadINI.sGetINI(Application.StartupPath & "\options.ini", "FactorList", "FactorCount", 0)
         Scount = 0
 
-        ' Reads keys 1 through FactorCount+1. Blank or missing entries are skipped, so a
-        ' FactorCount of 0 still reads key "1".
-        For Scount = 0 To Flist
+        ' Reads keys 1 through FactorCount. Blank or missing entries are skipped.
+        For Scount = 0 To Flist - 1
             tmpStr = readINI.ReadINI.sGetINI(Application.StartupPath & "\options.ini", "FactorList", (Scount + 1).ToString, "")
             If tmpStr <> "" Then
                 ListBox1.Items.Add(tmpStr)
@@ -223,6 +222,7 @@ Public Class diaOptions
         ' Val takes the leading number of the text, and text with no leading number gives 0.
         dEditDlg.sFactor = Val(ListBox1.Items(ListBox1.SelectedIndex).ToString)
         dEditDlg.ShowDialog()
+        dEditDlg.Dispose()
         ' The factor is the number at the start of the entered text, so text with no number gives 0.
         dEditDlg.sFactor = Val(dEditDlg.sFactor)
 
@@ -244,6 +244,7 @@ Public Class diaOptions
         dEditDlg.Text = "Add Multiplier/Factor"
         dEditDlg.sFactor = 0
         dEditDlg.ShowDialog()
+        dEditDlg.Dispose()
         dEditDlg.sFactor = Val(dEditDlg.sFactor)
 
         ' As when editing, a result of 0 adds nothing.
@@ -303,8 +304,8 @@ Public Class diaOptions
             .Filter = "Access database (*.mdb)|*.mdb"
             .Title = "Select Access Database"
             .InitialDirectory = Application.StartupPath
-            .ShowDialog()
-            TextBox4.Text = .FileName
+            ' A cancelled dialog keeps the location already shown.
+            If .ShowDialog() = DialogResult.OK Then TextBox4.Text = .FileName
         End With
     End Sub
 

@@ -26,7 +26,7 @@ Partial Public Class frmBinaryViewer
         If Binary_Loaded = False Then Exit Sub
 
         MessageBox.Show("Choose a color to mark the selected tables.", "Choose Color", MessageBoxButtons.OK, MessageBoxIcon.None)
-        ColorDialog1.ShowDialog()
+        If ColorDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         Dim ListBoxItemIndex, TableIndex As Short
 
@@ -38,6 +38,7 @@ Partial Public Class frmBinaryViewer
 
                 Dim cnt As Integer = 0
 
+                TableIndex = -1 ' an item with no CalInfo entry colours nothing
                 For cnt = 0 To CheckedListBox1.Items.Count
                     If CalInfo(cnt, 0) = CheckedListBox1.Items(ListBoxItemIndex).ToString Then
                         TableIndex = cnt
@@ -45,7 +46,7 @@ Partial Public Class frmBinaryViewer
                     End If
                 Next
 
-                Color_Grid(TableIndex, ColorDialog1.Color, False)
+                If TableIndex >= 0 Then Color_Grid(TableIndex, ColorDialog1.Color, False)
             End If
 
         Next
@@ -190,14 +191,14 @@ Partial Public Class frmBinaryViewer
         If Binary_Loaded = False Then Exit Sub
 
         If DisableChecksumChecking = False Then
-            ' The stored checksum is read only when both the checksum and OSID locations were
-            ' found and a binary length is set.
+            ' The stored checksum is read and checked only when both the checksum and OSID
+            ' locations were found and a binary length is set.
             If OSID_Location > 0 And CRC_Location > 0 And CurrentBinaryLength > 0 Then
                 BIN_CRC = GetBinaryCRC(CRC_Location)
-            End If
 
-            If BIN_CRC <> CalculateChecksum(Current_Binary_File, CRC_Location) Then
-                MsgBox("CRC Mismatch")
+                If BIN_CRC <> CalculateChecksum(Current_Binary_File, CRC_Location) Then
+                    MsgBox("CRC Mismatch")
+                End If
             End If
         End If
 
@@ -251,7 +252,8 @@ Partial Public Class frmBinaryViewer
 
         Dim ENDInt, StartInt, I As Integer
 
-        Dim Temp = Hex(binCRCLocation)
+        ' Padded to five digits, so a location below 10000 splits as well.
+        Dim Temp = Hex(binCRCLocation).PadLeft(5, "0"c)
 
         ENDInt = Convert.ToInt32(Temp.Substring(0, 4), 16)
         StartInt = Convert.ToInt32(Temp.Substring(4, 1), 16)
@@ -471,7 +473,7 @@ Partial Public Class frmBinaryViewer
         If RowHeaders.Length = 3 And CncTableRowCount > 3 Then
             If RowHeaders(1) = "by" Then
                 Dim IncrementBy As Single = Val(RowHeaders(2))
-                Dim NewStartPosition As Integer = Val(RowHeaders(0))
+                Dim NewStartPosition As Single = Val(RowHeaders(0))
                 ReDim RowHeaders(0 To CncTableRowCount)
                 For I = 0 To CncTableRowCount
                     RowHeaders(I) = Val(NewStartPosition).ToString

@@ -324,6 +324,14 @@ Partial Public Class frmBinaryViewer
                 i2 += 1
                 j2 += 2
             Else
+                ' A failed partial match goes back to its first byte, so the search goes on from
+                ' the byte after it and a match overlapping the failed one is still found.
+                If i2 > 0 Then
+                    i3 -= i2
+                    i = j * 16 + i - i2
+                    j = i \ 16
+                    i = i Mod 16
+                End If
                 i2 = 0
                 j2 = 0
             End If
@@ -385,6 +393,7 @@ FindTable:
             tmpFrm2.Text = "Enter table name"
             tmpFrm2.sFactor = TextBox5.Text
             tmpFrm2.ShowDialog()
+            tmpFrm2.Dispose()
             ' "0" from the rename form means cancel, so a table cannot be renamed to "0" here.
             If tmpFrm2.sFactor = "0" Then Exit Function
             TextBox5.Text = tmpFrm2.sFactor
@@ -506,9 +515,9 @@ FindTable:
     Private Sub ResetAfterEdit(ByVal tmpIndex As Integer)
         'Resets the form after modification, to view the changes.
         LoadListBox()
-        ' FindString matches the first item that starts with the text, ignoring case. It returns
+        ' FindStringExact matches the first item with the whole text, ignoring case. It returns
         ' -1 when none does, which clears the selection.
-        CheckedListBox1.SelectedIndex = CheckedListBox1.FindString(TextBox5.Text)
+        CheckedListBox1.SelectedIndex = CheckedListBox1.FindStringExact(TextBox5.Text)
         Button2.Text = "Add Table"
         Add_New = False
         Edit_Table = False
@@ -627,11 +636,12 @@ FindTable:
 
     Private Sub CheckedListBox1_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles CheckedListBox1.MouseUp
         Dim SelectedIndex, i As Integer
-        If e.Button = Windows.Forms.MouseButtons.Left Then
+        ' A click with no item selected, such as in the list's empty area, shows nothing.
+        If e.Button = Windows.Forms.MouseButtons.Left And CheckedListBox1.SelectedIndex >= 0 Then
             i = 0
             
             ' The first CalInfo entry whose name matches the selected item wins. With no match,
-            ' SelectedIndex stays 0 and the first table is shown. An item must be selected.
+            ' SelectedIndex stays 0 and the first table is shown.
             For i = 0 To 5000
                 If CalInfo(i, 0) = CheckedListBox1.Items(CheckedListBox1.SelectedIndex).ToString Then
                     SelectedIndex = i

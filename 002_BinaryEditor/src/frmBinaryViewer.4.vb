@@ -266,6 +266,8 @@ Partial Public Class frmBinaryViewer
             Button2.Text = "Add"
             Edit_Table = False
             Add_New = False
+            TextBox1.ForeColor = Color.Black
+            TextBox16.ForeColor = Color.Black
         End If
     End Sub
 
@@ -356,11 +358,10 @@ Partial Public Class frmBinaryViewer
         If Add_New Or Edit_Table = True Then
             CalLoc = (e.RowIndex * 16) + e.ColumnIndex
             hexCalLoc = Hex(CalLoc)
-            ' Pad four hex digits to five so the Go To menu, which needs exactly five, can parse
-            ' it. Row &H123 column 4 gives 4660, "1234", then "01234". Shorter values are not
-            ' padded.
-            If hexCalLoc.Length = 4 Then
-                hexCalLoc = "0" & hexCalLoc
+            ' Pad to five hex digits so the Go To menu, which needs exactly five, can parse it.
+            ' Row &H123 column 4 gives 4660, "1234", then "01234"; offset 255 gives "000FF".
+            If hexCalLoc.Length < 5 Then
+                hexCalLoc = hexCalLoc.PadLeft(5, "0"c)
             End If
             TextBox1.Text = hexCalLoc
             ' Red marks a start address picked from the grid but not yet saved. Every save, cancel
@@ -655,7 +656,7 @@ Partial Public Class frmBinaryViewer
     Private Sub UncolorSelectedTableToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UncolorSelectedTableToolStripMenuItem.Click
         Dim I As Integer
         Dim cellIndex As Integer
-        cellIndex = 0
+        cellIndex = -1
         ' Nothing happens unless a table is selected in the list.
         If CheckedListBox1.SelectedIndex < 0 Then
             Exit Sub
@@ -667,8 +668,9 @@ Partial Public Class frmBinaryViewer
                 Exit For
             End If
         Next
-        ' True and white are passed to remove the table's colouring.
-        Color_Grid(cellIndex, Color.White, True)
+        ' True and white are passed to remove the table's colouring. A name that is not stored
+        ' uncolours nothing.
+        If cellIndex >= 0 Then Color_Grid(cellIndex, Color.White, True)
     End Sub
 
     Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click

@@ -409,7 +409,7 @@ Partial Public Class frmBinaryViewer
         ' any table is written.
         PCMID = CalNumber
 
-        If PCMID = 0 Then Exit Sub
+        If PCMID = 0 Then Cnn.Close() : Exit Sub
 
 
         Query = "Select * from CalParameters where intDevID = " & PCMID.ToString & " order by intCalCategory"
@@ -572,7 +572,8 @@ Partial Public Class frmBinaryViewer
         readINI.ReadINI.writeINI(NewFileName, "Main", "Table_Count", TableNumber.ToString)
 
         cmd = Nothing
-        dr.Close()
+        If dr IsNot Nothing Then dr.Close()
+        Cnn.Close()
 
         Label11.Visible = False
 
@@ -680,7 +681,7 @@ Partial Public Class frmBinaryViewer
         Catch ex As Exception
             MessageBox.Show("Error Detected in Database..." & vbCrLf & vbCrLf & ex.Message)
         Finally
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
             Cnn.Close()
         End Try
     End Sub
@@ -835,9 +836,10 @@ Partial Public Class frmBinaryViewer
             ' Cols runs 1 to 16 here, so Cols - 1 is the zero-based column "0" to "F".
             InputRow(Cols - 1) = TempBinCell
 
-            ' A row enters the table only once all 16 columns are filled.
+            ' A row enters the table once all 16 columns are filled. Without b_SkipGrid, Cols is
+            ' reset below, after the grid's own cell is written.
             If Cols = 16 Then
-                Cols = 0
+                If b_SkipGrid Then Cols = 0
                 ds.Tables(0).Rows.Add(InputRow)
                 InputRow = ds.Tables(0).NewRow()
             End If
@@ -873,6 +875,8 @@ Partial Public Class frmBinaryViewer
                 DataGridView1.Rows(Rows).HeaderCell.Value = tempRowHex
             End If
         Next a
+        ' A last row of fewer than 16 bytes enters the table too.
+        If Cols > 0 Then ds.Tables(0).Rows.Add(InputRow)
 
         br.Close()
         FS.Close()

@@ -18,17 +18,18 @@ Public Class frmDataGridView1
     End Sub
 
     ''' <summary>
-    ''' Offers to save pending edits. The empty Catch and the unset e.Cancel mean closing always
-    ''' goes ahead, including when no dataset was ever loaded.
+    ''' Offers to save pending edits. A save that fails keeps the form open with the edits. When no
+    ''' dataset was ever loaded, the Catch lets closing go ahead.
     ''' </summary>
     Private Sub frmDataGridView1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Try
             If dsEditDataset.HasChanges Then
                 If MsgBox("Do you want to save you changes?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    UpdateOSIDDataDataset()
+                    e.Cancel = UpdateOSIDDataDataset()
                 End If
             End If
         Catch ex As Exception
+            If dsEditDataset IsNot Nothing Then MsgBox("Error saving changes..." & vbNewLine & ex.Message) : e.Cancel = True
         End Try
     End Sub
 
@@ -131,15 +132,14 @@ Public Class frmDataGridView1
                 If CheckOSIDRecord = "" Or dsChanges.Tables(0).Rows(RowIDX).RowState = DataRowState.Added Then
                     strSQLcommand = "INSERT INTO OSIDData (" & strFieldList & ") VALUES (" & tmpString & ")"
                 Else
-                    ' OLE DB binds ? by position, not by name; this single parameter fills the
-                    ' WHERE placeholder.
-                    strSQLcommand = "UPDATE OSIDData SET " & mDatabase.GenerateUpdateString_FromDataset(dsChanges, RowIDX) & " where OSID=?"
+                    ' OLE DB binds ? by position, not by name: the SET values come first, and this
+                    ' parameter fills the WHERE placeholder.
+                    strSQLcommand = "UPDATE OSIDData SET " & mDatabase.GenerateUpdateString_FromDataset(dsChanges, RowIDX, cmd) & " where OSID=?"
                     cmd.Parameters.AddWithValue("@OSID", dsChanges.Tables(0).Rows(RowIDX).Item("OSID"))
                 End If
                 cmd.CommandText = strSQLcommand
-                ' Only a failed lookup sets errorOccured; a failed write is reported and the loop
-                ' goes on.
-                Try : cmd.ExecuteNonQuery() : Catch ex As Exception : MsgBox("Error saving record" & vbNewLine & ex.Message) : End Try
+                ' A failed write is reported and sets errorOccured, so the edits stay pending.
+                Try : cmd.ExecuteNonQuery() : Catch ex As Exception : MsgBox("Error saving record" & vbNewLine & ex.Message) : errorOccured = True : End Try
             End If
         Next
         'HIDE PROGRESS BAR
@@ -152,13 +152,14 @@ Public Class frmDataGridView1
             ' skipped after an error so the edits stay pending.
             Try : SaveDS.AcceptChanges() : Catch ex As Exception : MsgBox("Error saving changes to Dataset..." & vbNewLine & ex.Message) : errorOccured = True : End Try
         End If
-        MessageBox.Show("Finished saving changes to database.")
+        If Not errorOccured Then MessageBox.Show("Finished saving changes to database.")
         Return errorOccured
     End Function
 
     ''' <summary>
     ''' Builds the VALUES list from column 1 onward. Strings are quoted with ' doubled, e.g. it's
-    ''' becomes 'it''s'. With a single column the string stays empty and Substring throws.
+    ''' becomes 'it''s', and an empty value of another type is Null. With a single column the string
+    ''' stays empty and Substring throws.
     ''' </summary>
     Private Function SetOSIDValString(ByVal ds As System.Data.DataSet, ByVal Row As Short)
         Dim strValueString As String = ""
@@ -166,6 +167,8 @@ Public Class frmDataGridView1
         For intColNum = 1 To ds.Tables(0).Columns.Count - 1
             If ds.Tables(0).Columns(intColNum).DataType.ToString = "System.String" Then
                 strValueString += "'" & ds.Tables(0).Rows(Row)(intColNum).ToString.Replace("'", "''") & "', "
+            ElseIf IsDBNull(ds.Tables(0).Rows(Row)(intColNum)) Then
+                strValueString += "Null, "
             Else
                 strValueString += ds.Tables(0).Rows(Row)(intColNum).ToString & ", "
             End If

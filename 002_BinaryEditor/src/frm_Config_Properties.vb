@@ -55,8 +55,8 @@ Public Class frm_Config_Properties
         Dim tableCount As Integer
         Dim testString As String
 
-        ' Table_Count is stored as free text, so export only works when it holds a whole number.
-        tableCount = CInt(sGetINI(ini_Path, "Main", "Table_Count", ""))
+        ' Table_Count is stored as free text; Val takes its leading number, so text with none gives 0.
+        tableCount = Val(sGetINI(ini_Path, "Main", "Table_Count", ""))
 
         ' With zero tables no file is created, but the message below still reports 0 tables.
         If tableCount > 0 Then

@@ -31,6 +31,7 @@ Module mDatabase
 
             File.Delete(DatabaseLocation)
             File.Move((DatabaseLocation & ".tmp"), DatabaseLocation)
+            CompactDatabase = True
 
             If System.Runtime.InteropServices.Marshal.IsComObject(objJetEngine) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objJetEngine) 'get rid of the engine object since we're done
             objJetEngine = Nothing 'delete the JetEngine
@@ -91,18 +92,16 @@ Module mDatabase
     End Function
 
 
-    Function GenerateUpdateString_FromDataset(ByVal ds As DataSet, ByVal row As Int16)
+    Function GenerateUpdateString_FromDataset(ByVal ds As DataSet, ByVal row As Int16, ByVal cmd As OleDb.OleDbCommand)
         'generates and update string to be used in SQL commands based on the passed dataset and selected row
+        'each value goes to cmd as a parameter, in column order, ahead of any the caller adds after
         Dim sString As String = ""
         Dim I As Int16
         Dim s As String
 
         For I = 1 To (ds.Tables(0).Columns.Count - 1)
-            If ds.Tables(0).Columns(I).DataType.ToString = "System.String" Then
-                s = ds.Tables(0).Columns(I).ColumnName & " = '" & ds.Tables(0).Rows(row)(I).ToString & "', "
-            Else
-                s = ds.Tables(0).Columns(I).ColumnName & " = " & ds.Tables(0).Rows(row)(I).ToString & ", "
-            End If
+            s = ds.Tables(0).Columns(I).ColumnName & " = ?, "
+            cmd.Parameters.AddWithValue("@" & ds.Tables(0).Columns(I).ColumnName, ds.Tables(0).Rows(row)(I))
             sString = sString & s
         Next
 
@@ -112,20 +111,22 @@ Module mDatabase
 
     End Function
 
-    Function GenerateUpdateString_FromDataset_MergeTables(ByVal dsDataReader As OleDb.OleDbDataReader, ByVal ds As DataSet, ByVal row As Int16)
+    Function GenerateUpdateString_FromDataset_MergeTables(ByVal dsDataReader As OleDb.OleDbDataReader, ByVal ds As DataSet, ByVal row As Int16, ByVal cmd As OleDb.OleDbCommand)
         'generates and update string to be used in SQL commands based on the passed dataset and selected row
-        'modified specifically for the 'Merge Tables' option
+        'modified specifically for the 'Merge Tables' option: text values come from the reader
+        'each value goes to cmd as a parameter, in column order
         Dim sString As String = ""
         Dim I As Int16
         Dim s As String
 
         For I = 1 To (ds.Tables(0).Columns.Count - 1)
+            s = ds.Tables(0).Columns(I).ColumnName & " = ?, "
             If ds.Tables(0).Columns(I).DataType.ToString = "System.String" Then
-                sString = sString & dsDataReader(I).ToString
+                cmd.Parameters.AddWithValue("@" & ds.Tables(0).Columns(I).ColumnName, dsDataReader(I))
             Else
-                s = ds.Tables(0).Columns(I).ColumnName & " = " & ds.Tables(0).Rows(row)(I).ToString & ", "
-                sString = sString & s
+                cmd.Parameters.AddWithValue("@" & ds.Tables(0).Columns(I).ColumnName, ds.Tables(0).Rows(row)(I))
             End If
+            sString = sString & s
         Next
 
         sString = sString.Substring(0, sString.Length - 2)  'strip off last ', '
@@ -212,7 +213,7 @@ Module mDatabase
 
         If dlg.FileName <> "" Then
             'need to store the path for the next save
-            tbl_ExportPath = dlg.FileName.Substring(0, dlg.FileName.Length - (dlg.FileName.Length - dlg.FileName.LastIndexOf("\")))
+            tbl_ExportPath = dlg.FileName.Substring(0, dlg.FileName.Length - (dlg.FileName.Length - dlg.FileName.LastIndexOfAny({"\"c, "/"c})))
             FileName = dlg.FileName   'get the file name and path
             If File.Exists(FileName) Then
                 File.Delete(FileName)
@@ -296,10 +297,13 @@ Module mDatabase
                 ws.WriteLine("")
 
                 dlgProgress.Close()
+                ws.Close() 'the count goes into the file once the lines above are written to it
                 writeINI(FileName, "Main", "Table_Count", TableCount.ToString)
                 'Following may need to be removed b/c I modified how it works to flag if the tables are not important
                 MessageBox.Show("Finished exporting " & TableCount.ToString & " out of " & count.ToString & " tables to " & vbNewLine & FileName, "Finished Export", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
+                dlgProgress.Close()
+                MessageBox.Show("There was an error exporting the tables to " & FileName & vbNewLine & vbNewLine & ex.Message, "Export Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 ws.Close()
             End Try
@@ -424,6 +428,7 @@ Module mDatabase
             End If
 
             ValueLine = SetValString(dsChanges, RowNumber)
+            cm.Parameters.Clear() 'the last row's UPDATE values
 
             'Make sure we're not trying to add another copy of an existing row
             If dsChanges.Tables(0).Rows(RowNumber).RowState <> DataRowState.Added Then
@@ -470,7 +475,7 @@ Module mDatabase
                     UpdateCommand = "INSERT INTO TableData (" & FieldList & ") VALUES (" & ValueLine & ")" 'create append statement that will create a new record in the database
                 Else
                     'update existing record
-                    UpdateCommand = "UPDATE TableData SET " & GenerateUpdateString_FromDataset(dsChanges, RowNumber) & " where index=" & CurrentDSID.ToString 'create update statement
+                    UpdateCommand = "UPDATE TableData SET " & GenerateUpdateString_FromDataset(dsChanges, RowNumber, cm) & " where index=" & CurrentDSID.ToString 'create update statement
                 End If
 
                 'run update command
@@ -479,6 +484,7 @@ Module mDatabase
                     cm.ExecuteNonQuery()
                 Catch ex As Exception
                     MsgBox("Error saving record" & vbNewLine & ex.Message)
+                    ErrorOccured = True
                 End Try
             End If
         Next
@@ -501,7 +507,7 @@ Module mDatabase
                 ErrorOccured = True
             End Try
         End If
-        MessageBox.Show("Finished saving changes to database.")
+        If ErrorOccured = False Then MessageBox.Show("Finished saving changes to database.")
 
         Return ErrorOccured 'will return False if successful. True if not.
     End Function
@@ -865,6 +871,8 @@ ImportingDone:
                         iCount = iCount + 1 'incerement table counter for this OSID
 
                         'get type of cal map
+                        sColumnHeaders = "" 'a table without labels gets none of the last table's
+                        sRowHeaders = ""
                         If IsDBNull(dr2Setup("txtColumnLabel")) = False Then
                             sColumnHeaders = SplitHeaders(dr2Setup("txtColumnLabel"), dr2Setup("intColumnCount"), False)
                         End If
@@ -889,6 +897,7 @@ ImportingDone:
                         AddParameterValues(cmd, New Object() {dr.Item("intPCMID"), dr2Setup.Item("txtCalParameterTitle").ToString, dr2Setup.Item("txtCalParameterDescription").ToString, dr2Setup.Item("txtHexAddress").ToString, dr2Setup.Item("dblCalIncrementValue").ToString, dr2Setup.Item("intLength"), dr2Setup.Item("txtUnits").ToString, AlowNegative, dr2Setup.Item("intColumnCount"), sColumnHeaders, dr2Setup.Item("intRowCount"), sRowHeaders})
                         cmd.ExecuteNonQuery()
                     End While
+                    dr2Setup.Close()
 
                 Catch ex As Exception
                     MsgBox(ex.Message)
@@ -899,6 +908,8 @@ ImportingDone:
             MsgBox(ex.Message)
         End Try
         If dr IsNot Nothing Then dr.Close()
+        cn.Close()
+        cn2.Close()
     End Sub
 
     Function EditRowInDS(ByVal DestDS As DataSet, ByVal DestRowNumber As Int16, ByVal SourceDS As DataSet, ByVal SourceRowNumber As Int16) As Boolean

@@ -42,6 +42,30 @@ Public Class DatabaseTests
                      "Case 7" & vbNewLine & "    StartPos = ""1F2A0""" & vbNewLine & vbNewLine & "End Select", Clipboard.GetText)
     End Sub
 
+    ' Database Utilities > Fill Database Table copies each DHP table into Table_Modifier.db beside
+    ' the program; a table without labels gets none of the table before it.
+    <Fact>
+    Public Sub FillDatabaseTable_CopiesEachTableWithItsOwnHeaders()
+        Dim Target As String = Application.StartupPath & "/Table_Modifier.db", Dhp As String = Path.GetTempFileName
+        TestDatabase.Sql(Target, ".read " & Schema("Table_Modifier.sql"))
+        TestDatabase.Sql(Dhp, ".read " & Schema("DHP.sql"))
+        TestDatabase.Sql(Dhp, "insert into OSData (intDevID, intPCMID) values (7, 9352809); insert into CalParameters (intDevID, txtCalParameterTitle, txtColumnLabel, intColumnCount, txtRowLabel, intRowCount, dblCalMinValue, intLength) " &
+                         "values (7, 'A', 'rpm,#400#,!400!', 2, 'kpa,#20#,!20!', 2, 0, 2), (7, 'B', null, 1, null, 1, 0, 2)")
+        Try
+            Answering(AddressOf BinaryEditor.mDatabase.FillDatabaseTable, "OK", Dhp)
+            Assert.Equal("2|0 0", Sql(Target, "select count(*), (select Column_Header_String || ' ' || Row_Header_String from TableLocations where Table_Name = 'B') from TableLocations"))
+        Finally
+            File.Delete(Target)
+            File.Delete(Dhp)
+        End Try
+    End Sub
+
+    ' Pairs field names with values, a quoted value with a comma staying one value.
+    <Fact>
+    Public Sub GenerateUpdateString_KeepsQuotedCommasInOneValue()
+        Assert.Equal("A = 'x, y', B = 3", BinaryEditor.Module1.GenerateUpdateString("A, B", "'x, y', 3"))
+    End Sub
+
     <Fact>
     Public Sub CompactDatabase_LeavesTheCompactedDatabaseInPlace()
         Dim Db As String = NewDatabase("WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 2000) " & _

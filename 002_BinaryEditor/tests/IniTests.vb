@@ -16,6 +16,8 @@ Public Class IniTests
             d.Show()
             d.TextBox1.Text = "/tmp/bins"
             d.TextBox4.Text = Db
+            Answering(AddressOf d.Button4.PerformClick, "Cancel") ' browsing, then cancelled
+            Assert.Equal(Db, d.TextBox4.Text)
             d.RadioButton2.Checked = True
             d.OK_Button.PerformClick()
 
@@ -36,6 +38,19 @@ Public Class IniTests
             File.Move(Db, Application.StartupPath & "/TTDB.mdb")
             Assert.Equal("Database Error", Answering(AddressOf BinaryEditor.Module1.Load_Defaults, "OK"))
             Assert.Equal("", Answering(AddressOf BinaryEditor.Module1.Load_Defaults))
+
+            ' A file of the older layout, with database settings under [Paths] and a factor key left
+            ' past FactorCount.
+            File.Delete(Options)
+            readINI.ReadINI.writeINI(Options, "Paths", "UseDatabaseWhenAvailable", "True")
+            readINI.ReadINI.writeINI(Options, "FactorList", "FactorCount", "1")
+            readINI.ReadINI.writeINI(Options, "FactorList", "1", "2.5")
+            readINI.ReadINI.writeINI(Options, "FactorList", "2", "7")
+            d = New BinaryEditor.diaOptions
+            d.Show()
+            Assert.True(d.CheckBox2.Checked)
+            Assert.Equal({"2.5"}, d.ListBox1.Items.Cast(Of String))
+            d.Close()
         Finally
             File.Delete(Options)
             File.Delete(Db)
@@ -73,14 +88,25 @@ Public Class IniTests
     End Sub
 
     ' Tools > Binary Calculator: Hex divides the value by each factor of options.ini's
-    ' [FactorList], Dec multiplies the hex value by them.
+    ' [FactorList], Dec multiplies the hex value by them; an entry of 0 is no factor, and with no
+    ' factors both give nothing.
     <Fact>
     Public Sub BinaryCalculator_ConvertsWithTheFactorList()
         File.Delete(Options)
         Try
-            readINI.ReadINI.writeINI(BinaryEditor.Module1.OptionsPath, "FactorList", "FactorCount", "2")
+            readINI.ReadINI.writeINI(BinaryEditor.Module1.OptionsPath, "FactorList", "FactorCount", "0")
+            Dim None As New BinaryEditor.diaBinaryCalc
+            None.Show()
+            None.TextBox1.Text = "1000"
+            None.Button2.PerformClick()
+            None.Button3.PerformClick()
+            Assert.Empty(None.CheckedListBox1.Items)
+            None.Close()
+
+            readINI.ReadINI.writeINI(BinaryEditor.Module1.OptionsPath, "FactorList", "FactorCount", "3")
             readINI.ReadINI.writeINI(BinaryEditor.Module1.OptionsPath, "FactorList", "1", "2.5")
-            readINI.ReadINI.writeINI(BinaryEditor.Module1.OptionsPath, "FactorList", "2", "1")
+            readINI.ReadINI.writeINI(BinaryEditor.Module1.OptionsPath, "FactorList", "2", "0")
+            readINI.ReadINI.writeINI(BinaryEditor.Module1.OptionsPath, "FactorList", "3", "1")
             Dim c As New BinaryEditor.diaBinaryCalc
             c.Show()
             c.TextBox1.Text = "1000"

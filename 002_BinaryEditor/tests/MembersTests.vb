@@ -35,7 +35,8 @@ Public Class MembersTests
     End Sub
 
     ' View > Calibration Data shows the dataset, an edit shows under Changes not saved, Commit
-    ' writes it to TableData and Cancel Dataset Changes drops the next one.
+    ' writes it to TableData (a quote too), keeps it pending when the database refuses it, and
+    ' Cancel Dataset Changes drops the next one.
     <Fact>
     Public Sub ViewMenuShowsCommitsAndCancelsDatasetEdits()
         mDatabase.FillDataset(7, True)
@@ -43,15 +44,20 @@ Public Class MembersTests
         main.CalibrationDataInATableToolStripMenuItem.PerformClick()
         Assert.Same(mDatabase.dsTableData.Tables(0), CType(main.MdiChildren(0), frmDataGridView1).DataGridView1.DataSource)
 
-        mDatabase.dsTableData.Tables(0).Rows(1)("Units") = "us"
+        mDatabase.dsTableData.Tables(0).Rows(1)("Units") = "o'clock"
         main.ChangesNotSavedToTheDatabaseToolStripMenuItem.PerformClick()
         Assert.Equal(1, CType(CType(main.MdiChildren(1), frmDataGridView1).DataGridView1.DataSource, DataTable).Rows.Count)
         Answering(AddressOf main.TestButtonToolStripMenuItem.PerformClick, "OK")
-        Assert.Equal("us", Sql(Db, "select Units from TableData where TableName = 'Fuel A'"))
+        Assert.Equal("o'clock", Sql(Db, "select Units from TableData where TableName = 'Fuel A'"))
+
+        Sql(Db, "create trigger refuse before update on TableData when new.Units = 'x' begin select raise(abort, 'refused'); end")
+        mDatabase.dsTableData.Tables(0).Rows(1)("Units") = "x"
+        Answering(AddressOf main.TestButtonToolStripMenuItem.PerformClick, "OK") ' the error, and no "Finished"
+        Assert.True(mDatabase.dsTableData.HasChanges)
 
         mDatabase.dsTableData.Tables(0).Rows(1)("Units") = "s"
         Answering(AddressOf main.CancelDatasetChangesToolStripMenuItem.PerformClick, "Yes", "OK")
-        Assert.Equal("us", mDatabase.dsTableData.Tables(0).Rows(1)("Units"))
+        Assert.Equal("o'clock", mDatabase.dsTableData.Tables(0).Rows(1)("Units"))
         Assert.False(mDatabase.dsTableData.HasChanges)
     End Sub
 
@@ -74,7 +80,8 @@ Public Class MembersTests
 
     ' Database Utilities: Disable Export for DHP named tables goes through every map; Fix Category
     ' Spelling renames the main category; Merge Tables updates the map's tables of the same name
-    ' and adds the others, and with 9999 adds every table.
+    ' and adds the others, and with 9999 adds every table; its menu item stops at a cancelled
+    ' destination.
     <Fact>
     Public Sub DatabaseUtilitiesChangeTableData()
         Answering(AddressOf Module1.ResetOkToExportFlags, "Yes", "OK", "OK")
@@ -90,18 +97,36 @@ Public Class MembersTests
 
         Answering(Sub() mDatabase.CopyToDatabase_DataTables(Source, Db, 9999, True), "OK")
         Assert.Equal("8", Sql(Db, "select count(*) from TableData"))
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop)) ' where the file dialog opens
+        Using main As New MDIParent1
+            Answering(AddressOf main.ImportMAPFormAnotherDatabaseToolStripMenuItem.PerformClick, "OK", Source, "OK", "Cancel")
+        End Using
         File.Delete(Source)
     End Sub
 
-    ' Add OSID to MAP Data table: the grid loads OSIDData and saves an edit when closed.
+    ' Add OSID to MAP Data table: the grid loads OSIDData and saves an edit (a quote too) and a new
+    ' row with empty numbers when closed; an edit the database refuses keeps the grid open.
     <Fact>
     Public Sub OsidGridLoadsAndSavesOsidData()
         Sql(Db, "insert into OSIDData (OSID, MapNumber, Application) values (12345, 7, 'old')")
         Dim frm As New frmDataGridView1 With {.SQLStatement = "Select * from OSIDData order by OSID", .AllowGridAdd = True, .AllowGridEdit = True, .OpenDatasetWhenLoaded = True}
         frm.Show()
-        CType(frm.DataGridView1.DataSource, DataTable).Rows(0)("Application") = "new"
+        Dim t As DataTable = CType(frm.DataGridView1.DataSource, DataTable)
+        t.Rows(0)("Application") = "Jo's"
+        Dim Added As DataRow = t.NewRow
+        Added("OSID") = 777
+        t.Rows.Add(Added)
         Answering(AddressOf frm.Close, "Yes", "OK")
-        Assert.Equal("new", Sql(Db, "select Application from OSIDData where OSID = 12345"))
+        Assert.Equal("12345 7 Jo's|777 -", Sql(Db, "select group_concat(OSID || ' ' || ifnull(MapNumber, '-') || ' ' || Application, '|') from OSIDData"))
+
+        frm = New frmDataGridView1 With {.SQLStatement = "Select * from OSIDData order by OSID", .AllowGridEdit = True, .OpenDatasetWhenLoaded = True}
+        frm.Show()
+        Sql(Db, "create trigger refuse before update on OSIDData when new.Application = 'x' begin select raise(abort, 'refused'); end")
+        CType(frm.DataGridView1.DataSource, DataTable).Rows(1)("Application") = "x"
+        Answering(AddressOf frm.Close, "Yes", "OK")
+        Assert.True(frm.Visible)
+        Answering(AddressOf frm.Close, "No")
+        Assert.Equal("Jo's", Sql(Db, "select Application from OSIDData where OSID = 12345"))
     End Sub
 
     ''' <summary>Adds tables given as "MapNumber, 'TableName', 'Units', 'MainCategory', OKtoExport".</summary>

@@ -38,6 +38,8 @@ Public Module TestDatabase
                                            Captions.Add(f.Text)
                                            If Left.Count = 0 Then Unexpected.Add(f.Text)
                                            Dim a As Object = If(Left.Count > 0, Left.Dequeue, "Cancel"), Form As Form = f
+                                           ' A dialog shown again, as a file dialog is, is answered again.
+                                           AddHandler f.VisibleChanged, Sub() If Not Form.Visible Then Seen.Remove(Form)
                                            ' Answered after this tick, so that a box the answer opens gets its own.
                                            f.BeginInvoke(Sub() Answer(Form, a))
                                        Next

@@ -1,3 +1,4 @@
+<Collection("DatabaseLocation")>
 Public Class ToolsTests
     ' Tools > Get OSID reads the OSID from the last bytes of the file on disk: the three bytes
     ' before the last five when the file ends in FFFF or 0000, else the three before the last three.
@@ -14,6 +15,15 @@ Public Class ToolsTests
         bytes(59) = &H1 : bytes(60) = &H2 : bytes(61) = &H3 : bytes(62) = &H4 : bytes(63) = &H5
         File.WriteAllBytes(path, bytes)
         Assert.Equal((&H10203).ToString, Module1.Get_File_OSID(path))
+        File.Delete(path)
+    End Sub
+
+    ' Compare Binary Files asks for no report when the second binary is not chosen.
+    <Fact>
+    Public Sub CompareBinaries_StopsWhenTheSecondFileIsCancelled()
+        Dim path As String = IO.Path.GetTempFileName()
+        File.WriteAllBytes(path, {0, &H8E, &HB6, &H69, 0, 0, &HFF, &HFF}) ' OSID 9352809, of MAP 99
+        Assert.Equal("Open|Open|Missing Calibration File", Answering(Sub() BinaryCompare.CompareBinaries(False), path, "Cancel", "OK"))
         File.Delete(path)
     End Sub
 End Class

@@ -60,9 +60,11 @@ Public Class ViewerTests
 
     ' Job 2: a table is decoded in the lower grid from the list, the tree, a double-click on a
     ' marked hex cell and the show button; FFFF and FFFE are -1 and -2 where negatives are allowed.
+    ' A click in the list with no item selected shows nothing.
     <Fact>
     Public Sub ShowTable_FromListTreeMarkedCellAndShowButton()
         Dim v As frmBinaryViewer = Open(Bin)
+        ClickItem(v, "")
         ClickItem(v, "Idle Spark Offset")
         Assert.Equal({"-1", "-2", "1", "16"}, v.DataGridView2.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)))
 
@@ -140,8 +142,8 @@ Public Class ViewerTests
         Assert.Equal(Sum(b).ToString("X8"), BitConverter.ToString(b, &H7231A, 4).Replace("-", ""))
     End Sub
 
-    ' Job 5: a byte pattern is found and marked; the go-to button and the list's GoTo item select
-    ' the address.
+    ' Job 5: a byte pattern is found and marked, also where a partial match begins one byte
+    ' earlier; the go-to button and the list's GoTo item select the address.
     <Fact>
     Public Sub SearchAndGoTo_FindPatternAndSelectAddresses()
         Dim v As frmBinaryViewer = Open(Bin)
@@ -149,6 +151,8 @@ Public Class ViewerTests
         Answering(AddressOf v.Button9.PerformClick, "=a1b2c3", "No", "No", "No", "OK")
         Assert.Equal(Drawing.Color.Cyan, v.DataGridView1(2, 2).Style.BackColor)
         Assert.Equal(Drawing.Color.Cyan, v.DataGridView1(4, 2).Style.BackColor)
+        Answering(AddressOf v.Button9.PerformClick, "=d4e5", "No", "No", "No", "OK")
+        Assert.Equal({False, True, True}, {0, 1, 2}.Select(Function(c) v.DataGridView1(c, 3).Style.BackColor = Drawing.Color.Cyan))
 
         Answering(AddressOf v.Button13.PerformClick, "=10041")
         Assert.Equal(New Drawing.Point(1, &H1004), v.DataGridView1.CurrentCellAddress)
@@ -194,9 +198,19 @@ Public Class ViewerTests
         Assert.Equal("Idle Spark Offset,00010040,,Spark,Base Timing, , , ,1, ,4, ,1, , ,2,", File.ReadAllText(Csv).TrimEnd)
     End Sub
 
+    ' The checksum is checked only when the map defines one, and at any address.
+    <Fact>
+    Public Sub Checksum_CheckedOnlyWhereTheMapDefinesIt()
+        Sql("update TableData set MapNumber = 0 where TableName = 'Checksum'")
+        Dim v As frmBinaryViewer = Open(Bin)
+        Sql("update TableData set MapNumber = 99, StartPosition = '0FFF0' where TableName = 'Checksum'")
+        Assert.Equal("Open|BinaryEditor", Answering(AddressOf v.Button1.PerformClick, Bin, "OK"))
+    End Sub
+
     ' Job 8: a calibration .ini is built from a DHP database (the binary's OSID preselected, and a
-    ' cancel writes nothing), its properties edited and its table list exported, and it is loaded
-    ' as the configuration. Edit Config before any file shows the defaults.
+    ' cancel writes nothing; the database is closed after), its properties edited and its table
+    ' list exported, and it is loaded as the configuration. Edit Config before any file shows the
+    ' defaults. A DHP database without CalParameters gives an error box and an empty file.
     <Fact>
     Public Sub CalibrationFile_ImportPropertiesExportAndLoad()
         Dim v As frmBinaryViewer = Open(Bin)
@@ -217,6 +231,13 @@ Public Class ViewerTests
         Assert.Equal({"1", "Main Spark", "10000", "yes", "Spark", "Base Timing"}, {"Table_Count", "Table_Name", "Start_Position", "Allow_Negatives", "Category", "SubCategory"}.Select(Function(k) readINI.ReadINI.sGetINI(Ini, If(k = "Table_Count", "Main", "1"), k, "")))
         Answering(AddressOf v.Button4.PerformClick, "OK", Dhp, "OK", List, "Cancel")
         Assert.False(File.Exists(List))
+        Dim Ls As Process = Process.Start(New ProcessStartInfo("ls", "-l /proc/" & Process.GetCurrentProcess.Id & "/fd") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Assert.DoesNotContain(Dhp, Ls.StandardOutput.ReadToEnd)
+        Dim Bare As String = Path.Combine(Dir, "bare.dbf"), BareIni As String = Path.Combine(Dir, "bare.ini")
+        Sql(".read " & Schema("DHP.sql"), Bare)
+        Sql("drop table CalParameters; insert into OSData (intDevID, intPCMID, chrVinYear) values (7, 9352809, 'W')", Bare)
+        Answering(AddressOf v.Button4.PerformClick, "OK", Bare, "OK", BareIni, "OK", "OK")
+        Assert.Equal("0", readINI.ReadINI.sGetINI(BareIni, "Main", "Table_Count", ""))
 
         Dim Rename As Action(Of Form) = Sub(f)
                                              CType(f, frm_Config_Properties).TextBox3.Text = "Test Car"
@@ -320,8 +341,8 @@ Public Class ViewerTests
     End Sub
 
     ''' <summary>
-    ''' The image: random bytes, the tables' values, the pattern A1 B2 C3 at 22, OSID 8EB669 before
-    ''' a closing FFFF, and the checksum at 7231A.
+    ''' The image: random bytes, the tables' values, the patterns A1 B2 C3 at 22 and D4 D4 E5 at
+    ''' 30, OSID 8EB669 before a closing FFFF, and the checksum at 7231A.
     ''' </summary>
     Private Shared Function MakeBinary() As Byte()
         Dim b(524287) As Byte
@@ -330,6 +351,7 @@ Public Class ViewerTests
         Array.Copy(New Byte() {&HFF, &HFF, &HFF, &HFE, 0, 1, 0, &H10}, 0, b, &H10040, 8)
         Array.Copy(New Byte() {0, 1}, 0, b, &H12340, 2)
         Array.Copy(New Byte() {&HA1, &HB2, &HC3}, 0, b, &H22, 3)
+        Array.Copy(New Byte() {&HD4, &HD4, &HE5}, 0, b, &H30, 3)
         Array.Copy(New Byte() {0, &H8E, &HB6, &H69, 0, 0, &HFF, &HFF}, 0, b, 524280, 8)
         Array.Copy(BitConverter.GetBytes(CUInt(Sum(b))).Reverse.ToArray, 0, b, &H7231A, 4)
         Return b
