@@ -1,4 +1,4 @@
-/* Stand-in for the two calls of Windows' kernel32 that readINI.ReadINI (001_readINI/src/ReadINI.cs)
+/* Stand-in for the two calls of Windows' kernel32 that readINI.ReadINI (readINI/src/ReadINI.cs)
  * makes: GetPrivateProfileStringA and WritePrivateProfileStringA, which read and write INI files
  * ("[section]" lines, then "key=value" lines). Built as libkernel32.so next to readINI.dll, where
  * Mono looks for the "kernel32" library (the build of BinaryEditor.vbproj runs gcc on this file).
