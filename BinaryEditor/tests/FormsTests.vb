@@ -1,4 +1,4 @@
-' Tests of the forms of issue 7, each through the menu or caller that opens it.
+' Tests of the program's dialogs and tool forms, each through the menu or caller that opens it.
 <Collection("DatabaseLocation")>
 Public Class FormsTests
 

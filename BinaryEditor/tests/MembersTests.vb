@@ -97,7 +97,6 @@ Public Class MembersTests
 
         Answering(Sub() mDatabase.CopyToDatabase_DataTables(Source, Db, 9999, True), "OK")
         Assert.Equal("8", Sql(Db, "select count(*) from TableData"))
-        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop)) ' where the file dialog opens
         Using main As New MDIParent1
             Answering(AddressOf main.ImportMAPFormAnotherDatabaseToolStripMenuItem.PerformClick, "OK", Source, "OK", "Cancel")
         End Using

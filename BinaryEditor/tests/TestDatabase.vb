@@ -32,6 +32,8 @@ Public Module TestDatabase
     ''' </summary>
     Public Function Answering(ByVal job As Action, ByVal ParamArray answers() As Object) As String
         Dim Left As New Queue(Of Object)(answers), Seen As New List(Of Form), Captions As New List(Of String), Unexpected As New List(Of String)
+        ' Mono's file dialog opens on the Desktop and takes a typed path only where that folder is real.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         Dim Tick As EventHandler = Sub()
                                        For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible AndAlso Not Seen.Contains(x)).ToArray
                                            Seen.Add(f)
