@@ -225,9 +225,6 @@ Partial Public Class frmBinaryViewer
             'Do nothing
         Else
             LoadConfig(OFD.FileName)
-            Dim CopySize As Integer = OFD.FileName.Length
-            Dim LastSlash As Integer = OFD.FileName.LastIndexOf("\")
-            Dim LENS As Integer = CopySize - LastSlash
             ' The current Default_Config_Path is saved to options.ini so the next open dialog
             ' starts there.
             readINI.ReadINI.writeINI(Application.StartupPath & "\options.ini", "Paths", "Default_Config_Path", Default_Config_Path)
@@ -324,7 +321,7 @@ Partial Public Class frmBinaryViewer
         ViewerOpen = False
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmBinaryViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ViewerOpen = True
         ' Records where TextBox6 to TextBox9 start so they can be put back later.
         TextBoxLocations(0) = TextBox6.Location
@@ -351,7 +348,7 @@ Partial Public Class frmBinaryViewer
         CurrentGridPosition = (e.RowIndex * 16) + e.ColumnIndex
     End Sub
 
-    Private Sub DataGridView1_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
+    Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         Dim Calindex As Integer
         Dim CalLoc As Integer
         Dim hexCalLoc As String
@@ -433,11 +430,9 @@ Partial Public Class frmBinaryViewer
 
 
     Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
-        Dim Checkbox_listindex As Integer
         Dim Calindex As Integer
         ' The node text is the table name. It selects the list entry and the table data together.
-        Checkbox_listindex = CheckedListBox1.FindString(TreeView1.SelectedNode.Text)
-        CheckedListBox1.SelectedIndex = Checkbox_listindex
+        CheckedListBox1.SelectedIndex = CheckedListBox1.FindString(TreeView1.SelectedNode.Text)
         Calindex = GetCalInfoIndex(TreeView1.SelectedNode.Text)
         ' A category node names no table.
         If Calindex < 0 Then Exit Sub
@@ -513,7 +508,7 @@ Partial Public Class frmBinaryViewer
         MapDecimal = Convert.ToInt32(hexcol, 16)
         ' This is always MapDecimal, the last hex digit of the start, so col is the column and row
         ' is the start divided by 16. For "01234": col 4, row &H123 = 291.
-        col = LocalDecimal - Val(LocalDecimal - MapDecimal)
+        col = LocalDecimal - (LocalDecimal - MapDecimal)
         row = (LocalDecimal - col) / 16
 
         ' The result is the concatenated text of tablelength * ElementSize cells, not a numeric

@@ -26,7 +26,7 @@ Partial Public Class frmBinaryViewer
         DataGridView2.Columns.Clear()
 
         Dim tmpvalue As Single = 0
-        Dim ValueTooBig, Value_Need_Adjust As Boolean
+        Dim NegValueAllowed, Value_Need_Adjust As Boolean
         Dim X, Y, calinfo_Index, tmpDec, SkipAmount As Integer
         Dim tmpstr, tmpstr2, tmp_ToolTipText As String
 
@@ -47,7 +47,7 @@ Partial Public Class frmBinaryViewer
         'Get Address in the bin file
         Dim tmpAddress As String
         Dim ConvertedAddress As Long
-        Dim Current_Col_Position, Current_Row_Pos, Current_Col_Num As Integer
+        Dim StartRow, StartColumn, Current_Col_Num As Integer
         Dim DataGridViewColSize As Integer
         Dim DataGridViewRowSize As Integer '=========================
         Dim Row_Header_InterVal As Integer '=========================
@@ -79,8 +79,8 @@ Partial Public Class frmBinaryViewer
         ElementSize = Val(dsTableData.Tables(0).Rows(List_Index).Item("ElementSize"))
         ' The first four hex digits and the fifth are split apart: "01A2B" gives 0x01A2 = 418 and
         ' 0xB = 11. Only a start position of at least five characters reaches here.
-        Current_Col_Position = Convert.ToInt32(tmpAddress.Substring(0, 4), 16)
-        Current_Row_Pos = Convert.ToInt32(tmpAddress.Substring(4, 1), 16)
+        StartRow = Convert.ToInt32(tmpAddress.Substring(0, 4), 16)
+        StartColumn = Convert.ToInt32(tmpAddress.Substring(4, 1), 16)
         Current_Col_Num = 0
 
         '==========================================================
@@ -92,13 +92,13 @@ Partial Public Class frmBinaryViewer
 		'=====================================================================
 		If ColumnHeaders_Array.Length = 3 And NumOfColumns > 3 Then
 			If ColumnHeaders_Array(1) = "by" Then
-				Dim tmplngt As Single = Val(ColumnHeaders_Array(2))
+				Dim IncrementBy As Single = Val(ColumnHeaders_Array(2))
 				Dim tmpStart As Integer = Val(ColumnHeaders_Array(0))
 				
 				ReDim ColumnHeaders_Array(NumOfColumns)
 				For X = 0 To NumOfColumns
 					ColumnHeaders_Array(X) = Val(tmpStart).ToString
-					tmpStart += tmplngt
+					tmpStart += IncrementBy
 				Next
 			End If
 		End If
@@ -115,8 +115,8 @@ Partial Public Class frmBinaryViewer
         'Use addresses as basis.
 
         '========================================================
-        DataGridViewColSize = Current_Col_Position
-        DataGridViewRowSize = Current_Row_Pos
+        DataGridViewColSize = StartRow
+        DataGridViewRowSize = StartColumn
 
         ' Rows, DataGridView2rowsize etc
         calinfo_Index = Current_Col_Num '=========================
@@ -146,13 +146,13 @@ Partial Public Class frmBinaryViewer
         Next
         '========================================================
 
-        ValueTooBig = False
+        NegValueAllowed = False
         ' Any nonzero AllowNegative value turns on the offset for values above 32767.
         ' DisplayWholeNumbers below is read the same way.
         If dsTableData.Tables(0).Rows(List_Index).Item("AllowNegative") = 0 Then
-            ValueTooBig = False
+            NegValueAllowed = False
         Else
-            ValueTooBig = True
+            NegValueAllowed = True
         End If
 
         DropFraction = False
@@ -192,7 +192,7 @@ Partial Public Class frmBinaryViewer
                     If Convert.ToInt32(tmpstr, 16) <= 32767 Then
                         tmpvalue = Convert.ToInt32(tmpstr, 16) * Factor
                     Else
-                        If ValueTooBig Then
+                        If NegValueAllowed Then
                             tmpvalue = (Convert.ToInt32(tmpstr, 16) - 65536) * Factor
                         Else
                             tmpvalue = Convert.ToInt32(tmpstr, 16) * Factor
@@ -260,10 +260,9 @@ Partial Public Class frmBinaryViewer
         'Get the requested beginning, column number, and row number.
         '=====================================================================================
 
-        Dim Length As Integer = tmpStr.Length
         ' Dividing with / gives a Double, which is rounded on assignment. A 6-character pattern
         ' needs 3 matching cells.
-        Dim FinalLength As Integer = Length / 2
+        Dim FinalLength As Integer = tmpStr.Length / 2
         Dim j, i, i2, j2 As Integer
         Dim TmpIndex As Object
         ' DataGridView1 must have a current cell, and it sets the offered start point.
@@ -286,30 +285,30 @@ Partial Public Class frmBinaryViewer
             TmpIndex = 0
         End If
         '=====================================================================
-        Dim tmpBool As Boolean
+        Dim MarkAll As Boolean
 
         '==================================================
         'Now we need to test if they want to mark all...
         If MessageBox.Show("Do you want to mark all of the patterns found?", "Mark All", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            tmpBool = True
+            MarkAll = True
         Else
-            tmpBool = False
+            MarkAll = False
         End If
         '==================================================
 
         '==================================================
         'Choose the color to mark the found cells with
         '==================================================
-        Dim he As System.Drawing.Color
+        Dim MarkColor As System.Drawing.Color
         Dim tmpstr2 As String
         ' The colour dialog's result is not checked, so cancelling keeps whatever colour the
         ' dialog last held.
         If CheckBox1.Checked = False Then
             MessageBox.Show("Choose a color to mark the selected Cells.", "Choose Color", MessageBoxButtons.OK, MessageBoxIcon.None)
             ColorDialog1.ShowDialog()
-            he = ColorDialog1.Color
+            MarkColor = ColorDialog1.Color
         Else
-            he = Color.Cyan
+            MarkColor = Color.Cyan
         End If
 
 
@@ -341,14 +340,14 @@ Partial Public Class frmBinaryViewer
                 tmpstr2 = Hex(i3 - (i2 - 1))
                 ' Colouring runs backwards from the last matched cell. That cell is still (i, j)
                 ' here, because i only advances after this block.
-                Color_Selected_Cells(j, i, i2, he)
+                Color_Selected_Cells(j, i, i2, MarkColor)
                 ' Past row 5 the view scrolls so that four rows above the hit stay visible.
                 If j > 5 Then
                     DataGridView1.FirstDisplayedScrollingRowIndex = j - 4
 				Else
 					DataGridView1.FirstDisplayedScrollingRowIndex = j
 				End If
-                If tmpBool = False Then
+                If MarkAll = False Then
                     If MessageBox.Show("Found it at " & tmpstr2 & vbCrLf & vbCrLf & "Do you want to keep searching?",
 								  "Search",
 								  MessageBoxButtons.YesNo,
@@ -527,8 +526,6 @@ FindTable:
     ''' hold values, or the conversion to String fails.
     ''' </summary>
     Private Sub Listbox_Index_Changed(ByVal IndexNumber As Integer)
-        Dim tmpvalue As Integer
-        tmpvalue = IndexNumber
 
         '=========================================================================
 

@@ -182,7 +182,7 @@ Partial Public Class frmBinaryViewer
             ' Only the map numbers are compared, so OSIDs that share a map number give no warning.
             If Val(GetMapNumber(Current_BIN_OSID)) <> Val(Current_MAP_Number) Then
                 If Warning1 = False Then
-                    MessageBox.Show("The imported binary file has a different OSID then the calibration file" & vbNewLine & vbNewLine & "Binary OSID = " & Current_BIN_OSID & " - Binary MAP Number = " & CInt(GetMapNumber(Current_BIN_OSID)) & vbNewLine & "Calibration File OSID = " & Current_INI_OSID & " - Calibration MAP Number = " & Current_MAP_Number, "OSID Mismatch", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show("The imported binary file has a different OSID then the calibration file" & vbNewLine & vbNewLine & "Binary OSID = " & Current_BIN_OSID & " - Binary MAP Number = " & GetMapNumber(Current_BIN_OSID) & vbNewLine & "Calibration File OSID = " & Current_INI_OSID & " - Calibration MAP Number = " & Current_MAP_Number, "OSID Mismatch", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             End If
         End If
@@ -203,32 +203,32 @@ Partial Public Class frmBinaryViewer
         End If
 
         ' remove blank tree nodes
-        Dim CatCount, TableCount, N As Short
+        Dim TableCount, SubCatCount, N As Short
         Dim ParentIndex As Short
 
         N = 0
+        SubCatCount = 0
         TableCount = 0
-        CatCount = 0
         ParentIndex = 0
 
         ' Only the first six top-level category nodes are pruned.
         For Row = 0 To 5
 
-            TableCount = TreeView1.Nodes(Row).GetNodeCount(False)
+            SubCatCount = TreeView1.Nodes(Row).GetNodeCount(False)
 
 
             ParentIndex = 0
-            For N = 0 To TableCount - 1
+            For N = 0 To SubCatCount - 1
 
-                CatCount = TreeView1.Nodes(Row).Nodes(ParentIndex).GetNodeCount(False)
+                TableCount = TreeView1.Nodes(Row).Nodes(ParentIndex).GetNodeCount(False)
 
 
                 ' Removing a child shifts the later children down one place, so ParentIndex
                 ' advances only when a node is kept.
-                If CatCount < 1 Then
+                If TableCount < 1 Then
                     TreeView1.Nodes(Row).Nodes(ParentIndex).Remove()
-                    TableCount = TreeView1.Nodes(Row).GetNodeCount(False)
-                    If TableCount = 0 Then Exit For
+                    SubCatCount = TreeView1.Nodes(Row).GetNodeCount(False)
+                    If SubCatCount = 0 Then Exit For
                 Else
                     ParentIndex += 1
                 End If
@@ -299,8 +299,7 @@ Partial Public Class frmBinaryViewer
 
         For Index As Integer = 0 To TotalBinBytes - 1
             System.Windows.Forms.Application.DoEvents()
-            Dim TempByte As Byte = CurrentBinaryReader.ReadByte
-            ChunkArray(Index) = Val(TempByte)
+            ChunkArray(Index) = CurrentBinaryReader.ReadByte
         Next
 
 
@@ -413,7 +412,7 @@ Partial Public Class frmBinaryViewer
         Dim CncTableFactor As Single
         Dim BytesPerElement As Integer
         Dim BytesUsed As String
-        Dim Firstnibble, SecondNibble As Integer
+        Dim StartColumn, StartRow As Integer
         Dim column, row As Integer
         Dim RowsUsed As Integer
 
@@ -456,10 +455,10 @@ Partial Public Class frmBinaryViewer
         BytesPerElement = Val(dsTableData.Tables(0).Rows(List_Index).Item("ElementSize"))
 
 
-        Firstnibble = Convert.ToInt32(Index.Substring(4, 1), 16)
+        StartColumn = Convert.ToInt32(Index.Substring(4, 1), 16)
         ' Start positions are hex strings. The first four digits and the fifth digit are split
-        ' apart here, for example "1A2B3" gives SecondNibble 0x1A2B and Firstnibble 3.
-        SecondNibble = Convert.ToInt32(Index.Substring(0, 4), 16)
+        ' apart here, for example "1A2B3" gives StartRow 0x1A2B and StartColumn 3.
+        StartRow = Convert.ToInt32(Index.Substring(0, 4), 16)
 
         column = 0
         row = 0
@@ -494,8 +493,8 @@ Partial Public Class frmBinaryViewer
         If RowHeaders.Length >= CncTableRowCount Then StoredRowHeaders = True
         If ColumnHeader.Length >= CncTableColCount Then StoredColHeaders = True
 
-        RowsUsed = SecondNibble
-        ColumnHeaderCount = Firstnibble
+        RowsUsed = StartRow
+        ColumnHeaderCount = StartColumn
 
         Offset = column
 
@@ -593,7 +592,7 @@ Partial Public Class frmBinaryViewer
 
 
                 'write all table data to grid view cell
-                CurrentCellStart = (SecondNibble * 16) + (ColumnHeaderCount - BytesPerElement)
+                CurrentCellStart = (StartRow * 16) + (ColumnHeaderCount - BytesPerElement)
 
                 ' StartPos has already moved past this element, so BytesPerElement is subtracted
                 ' to show the address of the cell's first byte.

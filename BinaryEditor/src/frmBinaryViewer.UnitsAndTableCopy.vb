@@ -126,7 +126,7 @@ Partial Public Class frmBinaryViewer
         End If
     End Sub
 
-    Private Sub SplitContainer1_Panel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles SplitContainer1.Paint
+    Private Sub SplitContainer1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles SplitContainer1.Paint
 
         If SwapRowsAndColumns = True Then
 
@@ -361,7 +361,6 @@ Partial Public Class frmBinaryViewer
 
         Dim intTinyNum As String
         Dim TinyTunerStr As String
-        Dim IDAstring As String
         ' CopyToClipboard wins over CopyForIDA when both are set.
         If CopyToClipboard = True Then
             Clipboard.Clear()
@@ -390,8 +389,7 @@ Partial Public Class frmBinaryViewer
             Clipboard.Clear()
 
             ' Only spaces are replaced here; no leading underscore is added for a digit.
-            IDAstring = strTable(1).Replace(" ", "_")
-            Clipboard.SetText(IDAstring)
+            Clipboard.SetText(strTable(1).Replace(" ", "_"))
 
         End If
     End Sub

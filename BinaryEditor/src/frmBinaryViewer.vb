@@ -446,12 +446,12 @@ Partial Public Class frmBinaryViewer
                 End If
 
                 For a = 0 To 22
-                    If IsDBNull(dr(CInt(a))) = True Then
+                    If IsDBNull(dr(a)) = True Then
                         ' A null field becomes a single space so the Length and Val calls below
                         ' work on every column; Val of " " is 0.
                         sArr(a) = " "
                     Else
-                        sArr(a) = dr(CInt(a))
+                        sArr(a) = dr(a)
                     End If
 
 
@@ -619,19 +619,19 @@ Partial Public Class frmBinaryViewer
 
             dr = cmd.ExecuteReader()
 
-            Dim sPPref As String
-            Dim sPartNumber As String
-            Dim sCommentCode As String
+            Dim sCategory As String
+            Dim sSubCategory As String
+            Dim sComment As String
             Dim sCategoryID As String
-            Dim snewptr As Boolean
+            Dim NewCategory As Boolean
             Dim NewTreeNode As TreeNode
 
-            sPPref = ""
-            sPartNumber = ""
+            sCategory = ""
+            sSubCategory = ""
 
             sCategoryID = ""
-            sCommentCode = ""
-            snewptr = True
+            sComment = ""
+            NewCategory = True
             pubCategoryCount = 0
 
             ' Holds 201 entries; a further row throws, is caught below, and stops the tree at that
@@ -640,36 +640,36 @@ Partial Public Class frmBinaryViewer
 
             Try
                 Do While dr.Read
-                    If dr.Item(1).ToString <> sPPref Then
-                        snewptr = True
+                    If dr.Item(1).ToString <> sCategory Then
+                        NewCategory = True
                     End If
-                    sPPref = dr.Item(1).ToString
-                    sPartNumber = dr.Item(2).ToString
-                    sCommentCode = dr.Item(3).ToString
+                    sCategory = dr.Item(1).ToString
+                    sSubCategory = dr.Item(2).ToString
+                    sComment = dr.Item(3).ToString
 
                     With Me.TreeView1
-                        If snewptr Then
+                        If NewCategory Then
                             If RebuildCatlistOnly = False Then
-                                ' Nodes are keyed by their text, which the lookups by sPPref and
-                                ' sPartNumber below depend on.
-                                .Nodes.Add(sPPref, sPPref)
+                                ' Nodes are keyed by their text, which the lookups by sCategory and
+                                ' sSubCategory below depend on.
+                                .Nodes.Add(sCategory, sCategory)
                             End If
-                            snewptr = False
+                            NewCategory = False
                         End If
 
                         If RebuildCatlistOnly = False Then
-                            .Nodes(sPPref).Nodes.Add(sPartNumber, sPartNumber)
+                            .Nodes(sCategory).Nodes.Add(sSubCategory, sSubCategory)
                         End If
 
-                        pubCategoryList(pubCategoryCount, 0) = sPPref
-                        pubCategoryList(pubCategoryCount, 1) = sPartNumber
+                        pubCategoryList(pubCategoryCount, 0) = sCategory
+                        pubCategoryList(pubCategoryCount, 1) = sSubCategory
 
                         pubCategoryCount = pubCategoryCount + 1
 
                         ' Empty comments are skipped too, since "" equals Nothing for a String.
-                        If sCommentCode <> Nothing Then
+                        If sComment <> Nothing Then
                             If RebuildCatlistOnly = False Then
-                                .Nodes(sPPref).Nodes(sPartNumber).ToolTipText = sCommentCode
+                                .Nodes(sCategory).Nodes(sSubCategory).ToolTipText = sComment
                             End If
                         End If
                     End With
@@ -759,11 +759,11 @@ Partial Public Class frmBinaryViewer
         Dim TempInteger As Integer
         Dim row As DataGridViewRow
 
-        Dim CurrentBitCount As Long
+        Dim CurrentByteCount As Long
         Dim ProgressBarPercent As Single
         Dim TotalPercent As Single
 
-        CurrentBitCount = 0
+        CurrentByteCount = 0
         ProgressBarPercent = 0.0
         TotalPercent = 0.0
 
@@ -808,16 +808,16 @@ Partial Public Class frmBinaryViewer
         InputRow = ds.Tables(0).NewRow()
 
         For a = 0 To (FileLength - 1)
-            CurrentBitCount = CurrentBitCount + 1
+            CurrentByteCount = CurrentByteCount + 1
             TotalPercent = TotalPercent + ProgressBarPercent
             ' The label is updated every 10,000 bytes rather than per byte.
-            If CurrentBitCount = 10000 Then
+            If CurrentByteCount = 10000 Then
                 ' Summed Single steps drift from exactly 100, so values above 98 are shown as 100.
                 If TotalPercent > 98 Then
                     TotalPercent = 100
                 End If
 
-                CurrentBitCount = 0
+                CurrentByteCount = 0
                 Label11.Text = "Loading Data - " & Int(TotalPercent).ToString & "% complete - Please Wait..."
                 Application.DoEvents()
             End If
@@ -891,7 +891,7 @@ Partial Public Class frmBinaryViewer
         Application.DoEvents()
 
         For a = 0 To 15
-            DataGridView1.Columns(CInt(a)).Width = 30
+            DataGridView1.Columns(a).Width = 30
         Next a
 
 
