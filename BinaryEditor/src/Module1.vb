@@ -59,12 +59,12 @@ Module Module1
     Public Sub ResetOkToExportFlags()
         'Call to reset ALL tables to BE okayed for export
         FillDataset("ALL", True)
-        Dim IncludeTableName As Boolean = False
+        Dim AllowNonDHPTables As Boolean = False
 
         ' Answering No leaves tables without "DHP" in the name as they were. The DHP rows are
         ' cleared either way.
         If MessageBox.Show("Do you want to allow all tables that do not containd ""DHP"" to be viewed?", "", MessageBoxButtons.YesNo) = DialogResult.Yes Then
-            IncludeTableName = True
+            AllowNonDHPTables = True
         End If
 
         '==================================================================================
@@ -83,7 +83,7 @@ Module Module1
                         dsTableData.Tables(0).Rows(r).Item("OKToExport") = "0"
                     Else
                         'Tables other than those containing DHP are only enabled if the user agreed.
-                        If IncludeTableName Then dsTableData.Tables(0).Rows(r).Item("OKToExport") = "1"
+                        If AllowNonDHPTables Then dsTableData.Tables(0).Rows(r).Item("OKToExport") = "1"
                     End If
                 Next
             End If
@@ -180,14 +180,14 @@ Module Module1
         ' A True result from UpdateBinary only raises a message. The save still goes on with the
         ' array as it stands.
         If frmBinaryViewer.UpdateBinary() Then MsgBox("Error updating binary...")
-        Dim fsIn As System.IO.FileStream
+        Dim fsOut As System.IO.FileStream
         Dim BinWriter As System.IO.BinaryWriter
         Dim Checksum As String
         Dim i As Integer
         Dim FileName As String
         Dim pos As String
         Dim OSID As String
-        Dim ChecksumValid As Boolean = True
+        Dim SavedOK As Boolean = True
         Dim iChecksumLocation As String
 
         Dim sfd As New SaveFileDialog
@@ -217,9 +217,9 @@ Module Module1
             End Try
         End If
 
-        fsIn = New System.IO.FileStream(FileName, IO.FileMode.CreateNew, IO.FileAccess.Write)
+        fsOut = New System.IO.FileStream(FileName, IO.FileMode.CreateNew, IO.FileAccess.Write)
 
-        BinWriter = New System.IO.BinaryWriter(fsIn)
+        BinWriter = New System.IO.BinaryWriter(fsOut)
 
         Try
             ' Read from BinaryFile, so it reflects the bytes about to be written. A failure here
@@ -260,13 +260,13 @@ Module Module1
         Catch ex As Exception
             MessageBox.Show("There was an error saving the new binary file." & vbCrLf & vbCrLf & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' A failure only suppresses the finish message. The partly written file stays on disk.
-            ChecksumValid = False
+            SavedOK = False
         End Try
 
         'close file
         BinWriter.Close()
 
-        If ChecksumValid Then MsgBox("Finished saving file.")
+        If SavedOK Then MsgBox("Finished saving file.")
 
     End Sub
 
@@ -877,13 +877,13 @@ Module Module1
                 If Return_Position = False Then
                     ' Six hex digits become a number: bytes 8E B4 69 give 9352297. An empty string
                     ' makes Convert throw, and the Catch turns that into "".
-                    RetVal = Convert.ToInt32((RtHexByte), 16)
+                    RetVal = Convert.ToInt32(RtHexByte, 16)
                 Else
                     RetVal = RtPosition
                 End If
             Else
                 If Return_Position = False Then
-                    RetVal = Convert.ToInt32((RvHexByte), 16)
+                    RetVal = Convert.ToInt32(RvHexByte, 16)
                 Else
                     RetVal = RvPosition
                 End If
@@ -967,13 +967,13 @@ Module Module1
             If TempHexCheck = "FFFF" Or TempHexCheck = "0000" Then
                 If Return_Position = False Then
                     ' Three bytes as six hex digits: 8E B4 69 gives 9352297.
-                    RetVal = Convert.ToInt32((RtHexByte), 16)
+                    RetVal = Convert.ToInt32(RtHexByte, 16)
                 Else
                     RetVal = RtPosition
                 End If
             Else
                 If Return_Position = False Then
-                    RetVal = Convert.ToInt32((RvHexByte), 16)
+                    RetVal = Convert.ToInt32(RvHexByte, 16)
                 Else
                     RetVal = RvPosition
                 End If
@@ -997,7 +997,7 @@ Module Module1
     Public Sub ExportCalFiles(Optional ByVal PEonly As Boolean = False)
         Dim oFileName As String
         Dim wFileName As String
-        Dim tmpSeriesList As String = ""
+        Dim TableName As String = ""
         Dim Header As String = ""
 
         Dim TableCount As Integer
@@ -1014,7 +1014,7 @@ Module Module1
         Dim pb As ProgressDialog
         Dim i As Integer
         Dim OSID As String
-        Dim TableName As String
+        Dim StartPosition As String
 
         If ofd.FileName = "" Then
             Exit Sub
@@ -1063,7 +1063,7 @@ Module Module1
 
         If TableCount > 0 Then
             OSID = sGetINI(oFileName, "Main", "OSID", "00000000")
-            TableName = ""
+            StartPosition = ""
             ' The count is written as 0 first and set to the real number only after the loop, so
             ' an interrupted export leaves a count of 0.
             writeINI(result, OSID, "TableCount", "0")
@@ -1073,11 +1073,10 @@ Module Module1
             For i = 1 To TableCount
                 pb.Skipping.Text = "Yes"
 
-                ' At this point the variable holds the start position, not a table name.
-                TableName = sGetINI(oFileName, i.ToString, "Start_Position", "")
+                StartPosition = sGetINI(oFileName, i.ToString, "Start_Position", "")
                 ' Writes the upper-cased start position back into the source file, so an export
                 ' also changes the input.
-                writeINI(oFileName, i.ToString, "Start_Position", TableName.ToUpper)
+                writeINI(oFileName, i.ToString, "Start_Position", StartPosition.ToUpper)
                 'If The User Wanted To Export All The Items Then Go AHead.
                 If sGetINI(oFileName, i.ToString, "OK_To_Export", "no") = "yes" Or ExportAll Then
                     ' Reached when OK_To_Export is exactly "yes" (case-sensitive) or when
@@ -1101,10 +1100,10 @@ Module Module1
                         writeINI(result, OSID, FileNumber.ToString & "_Units", sGetINI(oFileName, i.ToString, "Units", ""))
                         writeINI(result, OSID, FileNumber.ToString & "_Element_Size", sGetINI(oFileName, i.ToString, "Element_Size", ""))
                         writeINI(result, OSID, FileNumber.ToString & "_Factor", sGetINI(oFileName, i.ToString, "Factor", ""))
-                        tmpSeriesList = sGetINI(oFileName, i.ToString, "Table_Name", "")
+                        TableName = sGetINI(oFileName, i.ToString, "Table_Name", "")
                         ' Underscores become spaces here. The PE branch keeps them in its key
                         ' names.
-                        writeINI(result, OSID, FileNumber.ToString & "_Table_Name", tmpSeriesList.Replace("_", " "))
+                        writeINI(result, OSID, FileNumber.ToString & "_Table_Name", TableName.Replace("_", " "))
                         writeINI(result, OSID, FileNumber.ToString & "_Column_Count", sGetINI(oFileName, i.ToString, "Column_Count", ""))
                         writeINI(result, OSID, FileNumber.ToString & "_Row_Count", sGetINI(oFileName, i.ToString, "Row_Count", ""))
                         writeINI(result, OSID, FileNumber.ToString & "_Row_Header_Step", sGetINI(oFileName, i.ToString, "Row_Header_Step", ""))
@@ -1284,17 +1283,17 @@ Module Module1
         For ct = 1 To CountValue
             Select Case DecimalPlaces
                 Case 0
-                    HeaderString &= Format(result, "####0.").ToString & ","
+                    HeaderString &= Format(result, "####0.") & ","
                 Case 1
-                    HeaderString &= Format(result, "####0.0").ToString & ","
+                    HeaderString &= Format(result, "####0.0") & ","
                 Case 2
-                    HeaderString &= Format(result, "####0.00").ToString & ","
+                    HeaderString &= Format(result, "####0.00") & ","
                 Case 3
-                    HeaderString &= Format(result, "####0.000").ToString & ","
+                    HeaderString &= Format(result, "####0.000") & ","
                 Case 4
-                    HeaderString &= Format(result, "####0.0000").ToString & ","
+                    HeaderString &= Format(result, "####0.0000") & ","
                 Case 5
-                    HeaderString &= Format(result, "####0.00000").ToString & ","
+                    HeaderString &= Format(result, "####0.00000") & ","
             End Select
             ' result is Single, so a long run of fractional steps drifts slightly before it is
             ' formatted.
@@ -1421,7 +1420,7 @@ Module Module1
 
         'Determine OSID Parameter.
         Dim BaseAdd_MBT As Long = Val(Get_OSID(BinFileName, True))
-        Dim Temp1 As String
+        Dim ChecksumHex As String
         Dim Start, StartLim As Integer
         Dim sum As Long
         Dim index As Integer
@@ -1505,12 +1504,12 @@ Module Module1
         End If
 
         ' Keeps the low eight hex digits, which is the sum modulo 2^32.
-        Temp1 = Hex(sum)
-        If Temp1.Length > 8 Then
-            Temp1 = Temp1.Remove(0, Temp1.Length - 8)
+        ChecksumHex = Hex(sum)
+        If ChecksumHex.Length > 8 Then
+            ChecksumHex = ChecksumHex.Remove(0, ChecksumHex.Length - 8)
         End If
 
-        CalculateChecksum = Temp1
+        CalculateChecksum = ChecksumHex
     End Function
 
 
@@ -1521,7 +1520,7 @@ Module Module1
     ''' stored checksum alone.
     ''' </summary>
     Public Function GenerateChecksum() As String
-        Dim Temp1 As String
+        Dim NoChecksum As String
         Dim ParamValue As String
         Dim ChecksumHex As String
         Dim index As Integer
@@ -1538,7 +1537,7 @@ Module Module1
         ' GetParameters2 and throws to the caller.
         strOSID = Get_OSID(Default_Binary_Path)
         'Generate Baseaddress for MBT
-        Temp1 = "00000"
+        NoChecksum = "00000"
 
 
         ' BaseAdd_MBT takes the checksum location column (number 1). Its four bytes are skipped in
@@ -1557,20 +1556,20 @@ Module Module1
                 BaseAdd_GFS = Convert.ToInt32(ParamValue, 16)
             Else
                 MsgBox("Can not generate checksum!" & vbCrLf & vbCrLf & "Open this file in PowrTuner and then save it." & vbCrLf & "Powrtuner will generate the new checksum for the modified file", MsgBoxStyle.Critical)
-                Return Temp1
+                Return NoChecksum
             End If
         Else
             MsgBox("Can not generate checksum!" & vbCrLf & vbCrLf & "Open this file in PowrTuner and then save it." & vbCrLf & "Powrtuner will generate the new checksum for the modified file", MsgBoxStyle.Critical)
-            Return Temp1
+            Return NoChecksum
         End If
 
         If BaseAdd_MBT = 0 Or BaseAdd_GFS = 0 Then
             'Can Not Generate CheckSum.
-            Return Temp1
+            Return NoChecksum
         End If
 
         'Get Year Model
-        ModelYear = GetParameters2(strOSID, 3)
+        ModelYear = GetParameters2(strOSID, RT.YearModel)
 
         'Check if Waste Gate addresses should be included
         WasteGate = False
