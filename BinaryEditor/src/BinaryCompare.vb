@@ -153,7 +153,7 @@ Module BinaryCompare
         sw.WriteLine("The original report was saved as " & tmpSaveFile)
         sw.WriteLine(" ")
 
-        Dim BinaryFile2Count As Integer
+        Dim SmallerFile As Integer
 
         Dim Bin1Count As Short
         Dim Bin2Count As Short
@@ -161,7 +161,7 @@ Module BinaryCompare
         Bin1Count = 0
         Bin2Count = 0
 
-        BinaryFile2Count = 0
+        SmallerFile = 0
 
         sw.WriteLine("Binary File #1: " & bin1)
         ' Binary1 and Binary2 must be loaded before the loop, which indexes them by each table's
@@ -199,10 +199,10 @@ Module BinaryCompare
         ' nothing is compared and no total is written.
         If Bin1Count < Bin2Count Then
             TableCount2 = Bin1Count
-            BinaryFile2Count = 1
+            SmallerFile = 1
         Else
             TableCount2 = Bin2Count
-            BinaryFile2Count = 2
+            SmallerFile = 2
         End If
 
         'Loop through and check the tables.
@@ -218,7 +218,7 @@ Module BinaryCompare
             Dim Bin1Start As Long
             Dim Bin2Start As Long
             Dim Counter As Long
-            Dim FoundUID As Boolean
+            Dim FoundDifference As Boolean
             Dim Bin1Value As Byte
             Dim Bin2Value As Byte
             Dim TempString1 As String = ""
@@ -245,7 +245,7 @@ Module BinaryCompare
                 For K = 0 To Bin2Count - 1
                     TableName1 = MyDataSet.Tables(0).Rows(I).Item("TableName")
                     TableName2 = MyDataSet.Tables(1).Rows(K).Item("TableName")
-                    FoundUID = False
+                    FoundDifference = False
 
                     ' Tables are paired by name only, not by position or category.
                     If TableName2 = TableName1 Then
@@ -283,7 +283,7 @@ Module BinaryCompare
                                     Bin2Value = Binary2(Counter + Bin2Start)
 
                                     If Bin1Value <> Bin2Value Then
-                                        FoundUID = True
+                                        FoundDifference = True
                                         TableName1 = MyDataSet.Tables(0).Rows(I).Item("TableName")
                                         If TableName1.ToUpper = "PROM_ID" Then
                                             TableName1 = "OSID"
@@ -439,7 +439,7 @@ Module BinaryCompare
         Dim tmpReturn As String
         Dim I As Integer
         Dim tmpByte As String
-        Dim tmpSuccess2 As String = ""
+        Dim tmpLastTwoBytes As String = ""
         Dim tmpByte_2 As String = ""
 
         Dim counter1 As Integer
@@ -452,14 +452,14 @@ Module BinaryCompare
         Try
             For I = 0 To tmpFileInfo.Length - 1
 
-                ' tmpSuccess2 is the previous byte plus the current one in hex, so after the loop
+                ' tmpLastTwoBytes is the previous byte plus the current one in hex, so after the loop
                 ' it holds the last two bytes, such as "FFFF".
-                tmpSuccess2 = tmpByte
+                tmpLastTwoBytes = tmpByte
                 tmpByte = Hex(MyBinaryReader.ReadByte)
                 If tmpByte.Length < 2 Then
                     tmpByte = "0" & tmpByte
                 End If
-                tmpSuccess2 &= tmpByte
+                tmpLastTwoBytes &= tmpByte
 
                 ' Collects the first 3 of the last 5 bytes and the first 3 of the
                 ' last 7 bytes of the file, along with their start positions.
@@ -493,7 +493,7 @@ Module BinaryCompare
 
         Try
             'If the last two bytes are FFFF or 0000, use the tmpOSID_2 value for the OSID
-            If tmpSuccess2 = "FFFF" Or tmpSuccess2 = "0000" Then
+            If tmpLastTwoBytes = "FFFF" Or tmpLastTwoBytes = "0000" Then
                 If Not Return_Position Then  ' If Return_Position is True, return the Start Position instead of the OSID
                     ' Six hex digits become a decimal string, e.g. "012A3C" gives 76348.
                     tmpReturn = Convert.ToInt32(tmpOSID_2, 16)

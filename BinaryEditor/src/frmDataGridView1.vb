@@ -103,7 +103,7 @@ Public Class frmDataGridView1
             'UPDATE PROGRESSBAR WHILE SAVING A LARGE NUMBER OF ROWS
             If RowCount > 50 Then
                 pbSaveStatus.ProgressBar1.Value = RowIDX
-                pbSaveStatus.Label1.Text = RowIDX.ToString & " of " & CInt(RowCount)
+                pbSaveStatus.Label1.Text = RowIDX.ToString & " of " & RowCount
                 ' Lets the dialog repaint while the loop holds the UI thread.
                 Application.DoEvents()
             End If

@@ -137,7 +137,7 @@ Module mDatabase
 
     Function GetMapNumber_Database(ByVal OSID As Long) As Int16
         'gets the MAP number based on the OSID
-        Dim dr As Int16 = 0 'holds return data
+        Dim MapNumber As Int16 = 0 'holds return data
 
         If DatabaseLocation = "" Then Exit Function
 
@@ -151,14 +151,14 @@ Module mDatabase
 
             strcom = "select MapNumber from OSIDData where OSID=" & Val(OSID)
             cmd = New OleDb.OleDbCommand(strcom, cn)
-            dr = CShort(Val(cmd.ExecuteScalar))
+            MapNumber = CShort(Val(cmd.ExecuteScalar))
         Catch ex As Exception
             MsgBox("Error retrieving MAP number..." & vbNewLine & vbNewLine & ex.Message)
         Finally
             cn.Close()
         End Try
 
-        Return dr
+        Return MapNumber
     End Function
 
     Public Function DeleteTableFromDatabase(ByVal TableIndex As Int16) As Boolean
@@ -399,7 +399,7 @@ Module mDatabase
         Dim UpdateCommand As String = "" 'holds SQL update command
         Dim ID As String = "" 'holds SQL commands
         Dim CurrentDSID As Int16    'holds the ID in the dataset for update
-        Dim ExistingRowCount As String 'holds count of number of existing row(s) sharing common key
+        Dim ExistingIndex As String 'holds the Index of an existing row sharing common key
 
         ProgressBar = Nothing
 
@@ -408,7 +408,7 @@ Module mDatabase
         Dim FieldList As String
         FieldList = "MapNumber, TableName, StartPosition, ElementSize, Factor, Units, DisplayWholeNumbers, AllowNegative, ColumnCount, ColumnHeaders, RowCount, RowHeaders, TableDescription, MainCategory, SubCategory, OKtoExport, DateAdded, LastModified"
 
-        RecordCount = CInt(dsChanges.Tables(0).Rows.Count) 'total number of records to save
+        RecordCount = dsChanges.Tables(0).Rows.Count 'total number of records to save
         If RecordCount > 50 Then
             'create progress form to display updates
             ProgressBar = New ProgressDialog
@@ -438,7 +438,7 @@ Module mDatabase
                 If IsDBNull(dsChanges.Tables(0).Rows(RowNumber).Item("index")) = False Then
                     cm.CommandText = "select index from TableData where index=" & dsChanges.Tables(0).Rows(RowNumber).Item("index")
                     Try
-                        ExistingRowCount = cm.ExecuteScalar 'run the Scalar
+                        ExistingIndex = cm.ExecuteScalar 'run the Scalar
                     Catch ex As Exception
                         MsgBox("Error checking record" & vbNewLine & ex.Message)
                         ErrorOccured = True
@@ -452,15 +452,15 @@ Module mDatabase
                     cm.Parameters.AddWithValue("@MapNumber", dsChanges.Tables(0).Rows(RowNumber).Item("MapNumber"))
                     cm.Parameters.AddWithValue("@TableName", dsChanges.Tables(0).Rows(RowNumber).Item("TableName"))
                     Try
-                        ExistingRowCount = cm.ExecuteScalar 'run the Scalar
+                        ExistingIndex = cm.ExecuteScalar 'run the Scalar
                     Catch ex As Exception
                         MsgBox("Error checking record" & vbNewLine & ex.Message)
                         ErrorOccured = True
                     End Try
                     cm.Parameters.Clear()
                     'if the OSID record exists in the Database, set CurrentDSID equal to the ID in the Database
-                    If ExistingRowCount <> "" Then
-                        CurrentDSID = Val(ExistingRowCount)
+                    If ExistingIndex <> "" Then
+                        CurrentDSID = Val(ExistingIndex)
                     Else
                         'There was an error creating the record
                         ErrorOccured = True
@@ -470,7 +470,7 @@ Module mDatabase
 
             'Save record if there was no error- update it if it exists previously, add it if new
             If ErrorOccured = False Then
-                If ExistingRowCount = "" Or dsChanges.Tables(0).Rows(RowNumber).RowState = DataRowState.Added Then
+                If ExistingIndex = "" Or dsChanges.Tables(0).Rows(RowNumber).RowState = DataRowState.Added Then
                     'append new record if does not exist
                     UpdateCommand = "INSERT INTO TableData (" & FieldList & ") VALUES (" & ValueLine & ")" 'create append statement that will create a new record in the database
                 Else
@@ -568,7 +568,7 @@ Module mDatabase
             For I = 0 To FieldList.Length - 1
                 For J = 0 To ds.Tables(0).Columns.Count - 1
                     FieldName = ds.Tables(0).Columns(J).ToString.ToLower
-                    FieldToCompare = FieldList(I).ToString
+                    FieldToCompare = FieldList(I)
                     If FieldName = FieldToCompare.ToLower Then
                         FieldExists = True
                         Exit For
@@ -912,7 +912,7 @@ ImportingDone:
         cn2.Close()
     End Sub
 
-    Function EditRowInDS(ByVal DestDS As DataSet, ByVal DestRowNumber As Int16, ByVal SourceDS As DataSet, ByVal SourceRowNumber As Int16) As Boolean
+    Function EditRowInDS(ByVal DestDS As DataSet, ByVal DestIndex As Int16, ByVal SourceDS As DataSet, ByVal SourceRowNumber As Int16) As Boolean
         'edits a row in the destination DS with the source DS values
 
         Dim ErrorOccured As Boolean = False
@@ -921,7 +921,7 @@ ImportingDone:
         For I = 0 To DestDS.Tables(0).Rows.Count - 1
             Try
                 If Not IsDBNull(DestDS.Tables(0).Rows(I)("Index")) Then 'if not it's the same as the destination database
-                    If DestDS.Tables(0).Rows(I)("Index") = DestRowNumber Then
+                    If DestDS.Tables(0).Rows(I)("Index") = DestIndex Then
                         'this is the correct row for the dest. db.
                         With DestDS.Tables(0)
                             .Rows(I)("MapNumber") = SourceDS.Tables(0).Rows(SourceRowNumber)("MapNumber")
