@@ -53,14 +53,13 @@ Partial Public Class MDIParent1
 
     Private Sub ExportAFRSparkTablesForTTToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportAFRSparkTablesForTTToolStripMenuItem.Click
         If mDatabase.ExportAFRSparkTables Then
-            ' Each Chr(13) & Chr(10) pair is a line break, so two pairs leave a blank line.
-            MessageBox.Show("The AFR Spark Modifier tables have been copied" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "The information has been sent to the clipboard")
+            MessageBox.Show("The AFR Spark Modifier tables have been copied" & vbCrLf & vbCrLf & "The information has been sent to the clipboard")
         End If
     End Sub
 
     Private Sub FixCategoryErrorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FixCategoryErrorToolStripMenuItem.Click
         ' The repair runs only on Yes. The prompt names the database it will change.
-        If MessageBox.Show("This will repair the MainCategory spelling error in all of the records in database located at:" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & mDatabase.DatabaseLocation & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Continue?", "Repair Spelling", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+        If MessageBox.Show("This will repair the MainCategory spelling error in all of the records in database located at:" & vbCrLf & vbCrLf & mDatabase.DatabaseLocation & vbCrLf & vbCrLf & "Continue?", "Repair Spelling", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             mDatabase.FixCategoryError()
         End If
     End Sub
@@ -159,7 +158,7 @@ Partial Public Class MDIParent1
     Private Sub AddOSIDToMAPDataTableToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddOSIDToMAPDataTableToolStripMenuItem.Click
         ' DialogResult and MsgBoxResult share numeric values for Yes, No and Cancel, so these
         ' cases match. Yes currently falls through and does nothing.
-        Select Case MessageBox.Show("You you want to add the new OSID to the OSIDData Table using the wizard?" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Clicking 'No' will open a datagrid that will allow you to edit/add OSID data manually", "Add OSID", MessageBoxButtons.YesNoCancel)
+        Select Case MessageBox.Show("You you want to add the new OSID to the OSIDData Table using the wizard?" & vbCrLf & vbCrLf & "Clicking 'No' will open a datagrid that will allow you to edit/add OSID data manually", "Add OSID", MessageBoxButtons.YesNoCancel)
             Case MsgBoxResult.Yes
             Case MsgBoxResult.No
                 OpenOSIDDataGrid()

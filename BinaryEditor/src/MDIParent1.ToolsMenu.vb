@@ -154,7 +154,7 @@ Partial Public Class MDIParent1
         If listAllTables Then
             tableListFile.WriteLine("Table list for OSID " & readINI.ReadINI.sGetINI(opf.FileName, "Main", "OSID", "0") & "  -  " & readINI.ReadINI.sGetINI(opf.FileName, "Main", "Table_Count", "0") & " Supported tables")
         Else
-            tableListFile.WriteLine("Table list for OSID " & readINI.ReadINI.sGetINI(opf.FileName, "Main", "OSID", "0") & "  -  " & y.ToString & " Additional tables - " & readINI.ReadINI.sGetINI(opf.FileName, "Main", "Table_Count", "0").ToString & " total tables")
+            tableListFile.WriteLine("Table list for OSID " & readINI.ReadINI.sGetINI(opf.FileName, "Main", "OSID", "0") & "  -  " & y.ToString & " Additional tables - " & readINI.ReadINI.sGetINI(opf.FileName, "Main", "Table_Count", "0") & " total tables")
         End If
         tableListFile.WriteLine(" ")
         For x = 0 To tableOrder.GetUpperBound(0)
