@@ -36,7 +36,7 @@ Public Class ViewerTests
         Directory.Delete(Dir, True)
     End Sub
 
-    ' Job 1: the open button reads the .bin into the hex grid, shows OSID and MAP number and lists
+    ' The open button reads the .bin into the hex grid, shows OSID and MAP number and lists
     ' the tables of that map, by name and in the category tree; a second .bin replaces the first.
     <Fact>
     Public Sub OpenBinary_ShowsGridStatusAndTheTablesOfItsMap()
@@ -58,7 +58,7 @@ Public Class ViewerTests
         Assert.Equal("Binary Table Locator - " & Second, v.Text)
     End Sub
 
-    ' Job 2: a table is decoded in the lower grid from the list, the tree, a double-click on a
+    ' A table is decoded in the lower grid from the list, the tree, a double-click on a
     ' marked hex cell and the show button; FFFF and FFFE are -1 and -2 where negatives are allowed.
     ' A click in the list with no item selected shows nothing.
     <Fact>
@@ -88,7 +88,7 @@ Public Class ViewerTests
         Assert.Equal("-1", v.DataGridView2(0, 0).Value)
     End Sub
 
-    ' Job 3: a definition is added (address from the grid, unit preset, categories), edited,
+    ' A definition is added (address from the grid, unit preset, categories), edited,
     ' copied and pasted, saved to the database when the next binary is opened, and deleted.
     <Fact>
     Public Sub TableDefinitions_AddEditCopyPasteSaveAndDelete()
@@ -129,7 +129,7 @@ Public Class ViewerTests
         Assert.DoesNotContain("Fan 2 On Temp", v.CheckedListBox1.Items.Cast(Of String))
     End Sub
 
-    ' Job 4: a byte edited in the hex grid is saved with the new checksum at 7231A.
+    ' A byte edited in the hex grid is saved with the new checksum at 7231A.
     <Fact>
     Public Sub SaveBinary_WritesEditedBytesAndTheirChecksum()
         Dim v As frmBinaryViewer = Open(Bin)
@@ -142,7 +142,7 @@ Public Class ViewerTests
         Assert.Equal(Sum(b).ToString("X8"), BitConverter.ToString(b, &H7231A, 4).Replace("-", ""))
     End Sub
 
-    ' Job 5: a byte pattern is found and marked, also where a partial match begins one byte
+    ' A byte pattern is found and marked, also where a partial match begins one byte
     ' earlier; the go-to button and the list's GoTo item select the address.
     <Fact>
     Public Sub SearchAndGoTo_FindPatternAndSelectAddresses()
@@ -161,7 +161,7 @@ Public Class ViewerTests
         Assert.Equal(New Drawing.Point(0, &H1234), v.DataGridView1.CurrentCellAddress)
     End Sub
 
-    ' Job 6: checked tables are coloured, the selected one uncoloured and coloured, colours
+    ' Checked tables are coloured, the selected one uncoloured and coloured, colours
     ' cleared; all, none or the tables of a name prefix are checked.
     <Fact>
     Public Sub ColoursAndChecks()
@@ -187,7 +187,7 @@ Public Class ViewerTests
         Assert.Equal({"Fan 1 On Temp"}, v.CheckedListBox1.CheckedItems.Cast(Of String))
     End Sub
 
-    ' Job 7: the shown definition is appended to a CSV file as one line.
+    ' The shown definition is appended to a CSV file as one line.
     <Fact>
     Public Sub ExportCsv_AppendsTheShownDefinition()
         Dim v As frmBinaryViewer = Open(Bin)
@@ -207,7 +207,7 @@ Public Class ViewerTests
         Assert.Equal("Open|BinaryEditor", Answering(AddressOf v.Button1.PerformClick, Bin, "OK"))
     End Sub
 
-    ' Job 8: a calibration .ini is built from a DHP database (the binary's OSID preselected, and a
+    ' A calibration .ini is built from a DHP database (the binary's OSID preselected, and a
     ' cancel writes nothing; the database is closed after), its properties edited and its table
     ' list exported, and it is loaded as the configuration. Edit Config before any file shows the
     ' defaults. A DHP database without CalParameters gives an error box and an empty file.
@@ -280,7 +280,7 @@ Public Class ViewerTests
         Assert.DoesNotContain("Fan 2 On Temp", v.CheckedListBox1.Items.Cast(Of String))
     End Sub
 
-    ' Job 9: View > Sort Order, filled once a binary is open, reorders the list.
+    ' View > Sort Order, filled once a binary is open, reorders the list.
     <Fact>
     Public Sub SortOrder_ReordersTheList()
         Dim v As frmBinaryViewer = Open(Bin)
